@@ -1,0 +1,10 @@
+/*
+ * Contract for forms that report unsaved edits through HasChanges.
+ */
+namespace IxtaVik
+{
+    interface IAppForm
+    {
+        bool HasChanges();
+    }
+}
