@@ -20,7 +20,6 @@ using System.Net.NetworkInformation;
 using System.Web;
 
 using IxtaVik.SAQWS;
-using RenreVan.Common.Cryptography;
 using IxtaVik.Defs;
 
 namespace IxtaVik

@@ -9,7 +9,6 @@
 using System;
 using System.Drawing;
 using System.Windows.Forms;
-using RenreVan.ResultsetsNET;
 using System.Data;
 using System.IO;
 using System.Text;

@@ -14,9 +14,6 @@ using System.Collections;
 using System.ComponentModel;
 using System.Windows.Forms;
 
-using RenreVan.BLL;
-using RenreVan.BLL.DBAL;
-using RenreVan.Common.Cryptography;
 
 using Microsoft.Practices.EnterpriseLibrary.ExceptionHandling;
 

@@ -1,0 +1,2 @@
+// SKELETON
+namespace ActiproSoftware.SyntaxEditor { public class SyntaxEditor : System.Windows.Forms.UserControl {} public class Document {} }
