@@ -741,6 +741,8 @@ Public Class ResultsetsNET
             Try
 
                 m_Cmd.CommandText = sSQL2.Trim
+                ' The connection takes one open reader at a time, so the last batch's reader is closed first.
+                If Not m_Reader Is Nothing AndAlso Not m_Reader.IsClosed Then m_Reader.Close()
                 ' Stored in the field so EndThread can close the reader if the worker ends early.
                 m_Reader = m_Cmd.ExecuteReader
 
@@ -1591,8 +1593,9 @@ Public Class ResultsetsNET
 
         Next
         thisDefaults = New ExcelDefaults(True, False, "\red0\green0\blue0", "\red255\green255\blue255", 8, "Arial")
-        ' Styles the range from the bookmarked first header cell to the current position.
-        FormatCells(oSheet, "GridHeader", thisDefaults, newPos.BookmarkRow, newPos.BookmarkColumn, newPos.Row, newPos.Column)
+        ' Styles the range from the bookmarked first header cell to the last header cell, one column
+        ' left of the current position.
+        FormatCells(oSheet, "GridHeader", thisDefaults, newPos.BookmarkRow, newPos.BookmarkColumn, newPos.Row, newPos.Column - 1)
         newPos.NextRow(1, oSheet.Rows(newPos.Row).Height)
 
         'Add a bookmark for later formatting
@@ -1646,9 +1649,9 @@ Public Class ResultsetsNET
         Next
 
         thisDefaults = New ExcelDefaults(False, False, "\red0\green0\blue0", "\red255\green255\blue255", 8, "Arial")
-        ' The detail style covers the bookmarked first data cell through LastRow and LastColumn as
-        ' tracked by ExcelPosition.
-        FormatCells(oSheet, "GridDetail", thisDefaults, newPos.BookmarkRow, newPos.BookmarkColumn, newPos.LastRow, newPos.LastColumn)
+        ' The detail style covers the bookmarked first data cell through LastRow and the column before
+        ' LastColumn, which ExcelPosition leaves one past the last cell written.
+        FormatCells(oSheet, "GridDetail", thisDefaults, newPos.BookmarkRow, newPos.BookmarkColumn, newPos.LastRow, newPos.LastColumn - 1)
 
         If Data.Footnote <> "" Then
             newPos.NextRow(1, -1)

@@ -39,6 +39,15 @@ namespace IxtaVik
             mitarix.MetaSQL = "select @@SPID as SPID,  db_name() as CurrentDB, USER as CurrentUser";
             mitarix.IsConnectedChanged += mitarix_IsConnectedChanged;
 
+            ReadOptions();
+        }
+
+        /// <summary>
+        /// Reads the batch separator of the SqlServer element of the connection options; run
+        /// again when the options change.
+        /// </summary>
+        protected override void ReadOptions()
+        {
             // Set batch separator
             bool na = false;
             string attributeName = "BatchSeparator";

@@ -201,9 +201,12 @@ namespace IxtaVik
             if (Program.SAQLicense.Key.LicenseType == "Professional" && MessageBox.Show("Are you sure you want to update your license key?", "Change Key", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) == DialogResult.No) { return; }
             try
             {
-                // Errors from parsing or saving are shown in red; on success UpdateStatus redraws
-                // the form.
-                Program.SAQLicense.ParseKey(ucLicensePrompt1.LicenseKey);
+                // Errors from parsing or saving are shown in red, and a key ParseKey refuses is
+                // never saved; on success UpdateStatus redraws the form.
+                if (!Program.SAQLicense.ParseKey(ucLicensePrompt1.LicenseKey))
+                {
+                    throw new Exception("Invalid key.");
+                }
                 Program.SAQLicense.SaveLicense(ucLicensePrompt1.LicenseKey);
                 UpdateStatus();
             }

@@ -1,17 +1,23 @@
-// SKELETON - to be filled in.
+// Stand-in for the zlib ZOutputStream class (a zlib port not served by NuGet here), not the real
+// library. It hands on to SharpZipLib's DeflaterOutputStream, which writes the zlib format (2-byte
+// header, deflate data, Adler-32 trailer) that a PDF FlateDecode stream needs.
 using System.IO;
+using ICSharpCode.SharpZipLib.Zip.Compression;
+using ICSharpCode.SharpZipLib.Zip.Compression.Streams;
+
 namespace zlib
 {
-    public class ZOutputStream : Stream
+    /// <summary>
+    /// Compresses what is written to it onto the output stream; Close finishes and closes the output.
+    /// </summary>
+    public class ZOutputStream : DeflaterOutputStream
     {
-        public ZOutputStream(Stream output, int level) { }
-        public void finish() { }
-        public override bool CanRead => false; public override bool CanSeek => false; public override bool CanWrite => true;
-        public override long Length => 0; public override long Position { get => 0; set { } }
-        public override void Flush() { }
-        public override int Read(byte[] b, int o, int c) => 0;
-        public override long Seek(long o, SeekOrigin s) => 0;
-        public override void SetLength(long v) { }
-        public override void Write(byte[] b, int o, int c) { }
+        /// <param name="level">0 to 9, or -1 for the default level.</param>
+        public ZOutputStream(Stream output, int level) : base(output, new Deflater(level)) { }
+
+        /// <summary>
+        /// Writes the rest of the deflate data and the Adler-32 trailer.
+        /// </summary>
+        public void finish() { Finish(); }
     }
 }

@@ -585,7 +585,7 @@ namespace IxtaVik.Options {
             // 
             // titleBoldCheckBox
             // 
-            titleBoldCheckBox.DataBindings.Add(new Binding("CheckState", formatBindingSource, "TitleBold", true));
+            titleBoldCheckBox.DataBindings.Add(new Binding("Checked", formatBindingSource, "TitleBold", true));
             titleBoldCheckBox.Location = new Point(187, 75);
             titleBoldCheckBox.Name = "titleBoldCheckBox";
             titleBoldCheckBox.Size = new Size(121, 24);
@@ -593,7 +593,7 @@ namespace IxtaVik.Options {
             // 
             // titleItalicCheckBox
             // 
-            titleItalicCheckBox.DataBindings.Add(new Binding("CheckState", formatBindingSource, "TitleItalic", true));
+            titleItalicCheckBox.DataBindings.Add(new Binding("Checked", formatBindingSource, "TitleItalic", true));
             titleItalicCheckBox.Location = new Point(187, 105);
             titleItalicCheckBox.Name = "titleItalicCheckBox";
             titleItalicCheckBox.Size = new Size(121, 24);
@@ -662,7 +662,7 @@ namespace IxtaVik.Options {
             // 
             // commentsBoldCheckBox
             // 
-            commentsBoldCheckBox.DataBindings.Add(new Binding("CheckState", formatBindingSource, "CommentsBold", true));
+            commentsBoldCheckBox.DataBindings.Add(new Binding("Checked", formatBindingSource, "CommentsBold", true));
             commentsBoldCheckBox.Location = new Point(187, 75);
             commentsBoldCheckBox.Name = "commentsBoldCheckBox";
             commentsBoldCheckBox.Size = new Size(121, 24);
@@ -670,7 +670,7 @@ namespace IxtaVik.Options {
             // 
             // commentsItalicCheckBox
             // 
-            commentsItalicCheckBox.DataBindings.Add(new Binding("CheckState", formatBindingSource, "CommentsItalic", true));
+            commentsItalicCheckBox.DataBindings.Add(new Binding("Checked", formatBindingSource, "CommentsItalic", true));
             commentsItalicCheckBox.Location = new Point(187, 105);
             commentsItalicCheckBox.Name = "commentsItalicCheckBox";
             commentsItalicCheckBox.Size = new Size(121, 24);
@@ -772,7 +772,7 @@ namespace IxtaVik.Options {
             // 
             // gridHeaderBoldCheckBox
             // 
-            gridHeaderBoldCheckBox.DataBindings.Add(new Binding("CheckState", formatBindingSource, "GridHeaderBold", true));
+            gridHeaderBoldCheckBox.DataBindings.Add(new Binding("Checked", formatBindingSource, "GridHeaderBold", true));
             gridHeaderBoldCheckBox.Location = new Point(187, 75);
             gridHeaderBoldCheckBox.Name = "gridHeaderBoldCheckBox";
             gridHeaderBoldCheckBox.Size = new Size(121, 24);
@@ -780,7 +780,7 @@ namespace IxtaVik.Options {
             // 
             // gridHeaderItalicCheckBox
             // 
-            gridHeaderItalicCheckBox.DataBindings.Add(new Binding("CheckState", formatBindingSource, "GridHeaderItalic", true));
+            gridHeaderItalicCheckBox.DataBindings.Add(new Binding("Checked", formatBindingSource, "GridHeaderItalic", true));
             gridHeaderItalicCheckBox.Location = new Point(187, 105);
             gridHeaderItalicCheckBox.Name = "gridHeaderItalicCheckBox";
             gridHeaderItalicCheckBox.Size = new Size(121, 24);
@@ -813,7 +813,7 @@ namespace IxtaVik.Options {
             // 
             // gridDetailBoldCheckBox
             // 
-            gridDetailBoldCheckBox.DataBindings.Add(new Binding("CheckState", formatBindingSource, "GridDetailBold", true));
+            gridDetailBoldCheckBox.DataBindings.Add(new Binding("Checked", formatBindingSource, "GridDetailBold", true));
             gridDetailBoldCheckBox.Location = new Point(187, 242);
             gridDetailBoldCheckBox.Name = "gridDetailBoldCheckBox";
             gridDetailBoldCheckBox.Size = new Size(121, 24);
@@ -821,7 +821,7 @@ namespace IxtaVik.Options {
             // 
             // gridDetailItalicCheckBox
             // 
-            gridDetailItalicCheckBox.DataBindings.Add(new Binding("CheckState", formatBindingSource, "GridDetailItalic", true));
+            gridDetailItalicCheckBox.DataBindings.Add(new Binding("Checked", formatBindingSource, "GridDetailItalic", true));
             gridDetailItalicCheckBox.Location = new Point(187, 272);
             gridDetailItalicCheckBox.Name = "gridDetailItalicCheckBox";
             gridDetailItalicCheckBox.Size = new Size(121, 24);
@@ -893,7 +893,7 @@ namespace IxtaVik.Options {
             // 
             // footnoteBoldCheckBox
             // 
-            footnoteBoldCheckBox.DataBindings.Add(new Binding("CheckState", formatBindingSource, "FootnoteBold", true));
+            footnoteBoldCheckBox.DataBindings.Add(new Binding("Checked", formatBindingSource, "FootnoteBold", true));
             footnoteBoldCheckBox.Location = new Point(187, 75);
             footnoteBoldCheckBox.Name = "footnoteBoldCheckBox";
             footnoteBoldCheckBox.Size = new Size(121, 24);
@@ -901,7 +901,7 @@ namespace IxtaVik.Options {
             // 
             // footnoteItalicCheckBox
             // 
-            footnoteItalicCheckBox.DataBindings.Add(new Binding("CheckState", formatBindingSource, "FootnoteItalic", true));
+            footnoteItalicCheckBox.DataBindings.Add(new Binding("Checked", formatBindingSource, "FootnoteItalic", true));
             footnoteItalicCheckBox.Location = new Point(187, 105);
             footnoteItalicCheckBox.Name = "footnoteItalicCheckBox";
             footnoteItalicCheckBox.Size = new Size(121, 24);

@@ -67,7 +67,7 @@ namespace IxtaVik.Options
             // 
             // includeStylesheetCheckBox
             // 
-            this.includeStylesheetCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.definitionsBindingSource, "IncludeStylesheet", true));
+            this.includeStylesheetCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.definitionsBindingSource, "IncludeStylesheet", true));
             this.includeStylesheetCheckBox.Location = new System.Drawing.Point(122, 5);
             this.includeStylesheetCheckBox.Name = "includeStylesheetCheckBox";
             this.includeStylesheetCheckBox.Size = new System.Drawing.Size(104, 24);
@@ -84,7 +84,7 @@ namespace IxtaVik.Options
             // 
             // encodeHTMLCheckBox
             // 
-            this.encodeHTMLCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.definitionsBindingSource, "EncodeHTML", true));
+            this.encodeHTMLCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.definitionsBindingSource, "EncodeHTML", true));
             this.encodeHTMLCheckBox.Location = new System.Drawing.Point(122, 27);
             this.encodeHTMLCheckBox.Name = "encodeHTMLCheckBox";
             this.encodeHTMLCheckBox.Size = new System.Drawing.Size(104, 24);
@@ -111,7 +111,7 @@ namespace IxtaVik.Options
             // 
             // embedImagesCheckBox
             // 
-            this.embedImagesCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.definitionsBindingSource, "EmbedImages", true));
+            this.embedImagesCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.definitionsBindingSource, "EmbedImages", true));
             this.embedImagesCheckBox.Location = new System.Drawing.Point(252, 5);
             this.embedImagesCheckBox.Name = "embedImagesCheckBox";
             this.embedImagesCheckBox.Size = new System.Drawing.Size(104, 24);

@@ -27,8 +27,6 @@ namespace IxtaVik.Options
                 {
                     css.ReadXml(m_File);
 
-                    CommitEndEdit();
-
                     css.AcceptChanges();
                 }
             }

@@ -536,7 +536,7 @@ namespace IxtaVik.Options
             // 
             // chkDocCompress
             // 
-            this.chkDocCompress.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.docBindingSource, "Compress", true));
+            this.chkDocCompress.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.docBindingSource, "Compress", true));
             this.chkDocCompress.Location = new System.Drawing.Point(145, 150);
             this.chkDocCompress.Name = "chkDocCompress";
             this.chkDocCompress.Size = new System.Drawing.Size(121, 24);
@@ -544,7 +544,7 @@ namespace IxtaVik.Options
             // 
             // chkDocSizeToContent
             // 
-            this.chkDocSizeToContent.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.docBindingSource, "SizeToContent", true));
+            this.chkDocSizeToContent.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.docBindingSource, "SizeToContent", true));
             this.chkDocSizeToContent.Location = new System.Drawing.Point(145, 180);
             this.chkDocSizeToContent.Name = "chkDocSizeToContent";
             this.chkDocSizeToContent.Size = new System.Drawing.Size(121, 24);
@@ -557,7 +557,7 @@ namespace IxtaVik.Options
             // 
             // chkHeaderBold
             // 
-            this.chkHeaderBold.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.headerBindingSource, "Bold", true));
+            this.chkHeaderBold.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.headerBindingSource, "Bold", true));
             this.chkHeaderBold.Location = new System.Drawing.Point(147, 16);
             this.chkHeaderBold.Name = "chkHeaderBold";
             this.chkHeaderBold.Size = new System.Drawing.Size(121, 24);
@@ -758,7 +758,7 @@ namespace IxtaVik.Options
             // 
             // chkFooterBold
             // 
-            this.chkFooterBold.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.footerBindingSource, "Bold", true));
+            this.chkFooterBold.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.footerBindingSource, "Bold", true));
             this.chkFooterBold.Location = new System.Drawing.Point(147, 16);
             this.chkFooterBold.Name = "chkFooterBold";
             this.chkFooterBold.Size = new System.Drawing.Size(121, 24);
@@ -864,7 +864,7 @@ namespace IxtaVik.Options
             // 
             // chkTitleBold
             // 
-            this.chkTitleBold.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.titleBindingSource, "Bold", true));
+            this.chkTitleBold.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.titleBindingSource, "Bold", true));
             this.chkTitleBold.Location = new System.Drawing.Point(142, 20);
             this.chkTitleBold.Name = "chkTitleBold";
             this.chkTitleBold.Size = new System.Drawing.Size(120, 24);
@@ -910,7 +910,7 @@ namespace IxtaVik.Options
             // 
             // chkCommentsBold
             // 
-            this.chkCommentsBold.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.commentsBindingSource, "Bold", true));
+            this.chkCommentsBold.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.commentsBindingSource, "Bold", true));
             this.chkCommentsBold.Location = new System.Drawing.Point(142, 20);
             this.chkCommentsBold.Name = "chkCommentsBold";
             this.chkCommentsBold.Size = new System.Drawing.Size(120, 24);
@@ -959,7 +959,7 @@ namespace IxtaVik.Options
             // 
             // chkGridBold
             // 
-            this.chkGridBold.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.gridBindingSource, "Bold", true));
+            this.chkGridBold.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.gridBindingSource, "Bold", true));
             this.chkGridBold.Location = new System.Drawing.Point(142, 20);
             this.chkGridBold.Name = "chkGridBold";
             this.chkGridBold.Size = new System.Drawing.Size(120, 24);
@@ -972,7 +972,7 @@ namespace IxtaVik.Options
             // 
             // chkGridHeaderBold
             // 
-            this.chkGridHeaderBold.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.gridBindingSource, "HeaderBold", true));
+            this.chkGridHeaderBold.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.gridBindingSource, "HeaderBold", true));
             this.chkGridHeaderBold.Location = new System.Drawing.Point(142, 49);
             this.chkGridHeaderBold.Name = "chkGridHeaderBold";
             this.chkGridHeaderBold.Size = new System.Drawing.Size(120, 24);
@@ -996,7 +996,7 @@ namespace IxtaVik.Options
             // 
             // chkGridRepeatHeader
             // 
-            this.chkGridRepeatHeader.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.gridBindingSource, "RepeatHeader", true));
+            this.chkGridRepeatHeader.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.gridBindingSource, "RepeatHeader", true));
             this.chkGridRepeatHeader.Location = new System.Drawing.Point(142, 128);
             this.chkGridRepeatHeader.Name = "chkGridRepeatHeader";
             this.chkGridRepeatHeader.Size = new System.Drawing.Size(120, 24);
@@ -1040,7 +1040,7 @@ namespace IxtaVik.Options
             // 
             // chkFootnoteBold
             // 
-            this.chkFootnoteBold.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.footnoteBindingSource, "Bold", true));
+            this.chkFootnoteBold.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.footnoteBindingSource, "Bold", true));
             this.chkFootnoteBold.Location = new System.Drawing.Point(142, 70);
             this.chkFootnoteBold.Name = "chkFootnoteBold";
             this.chkFootnoteBold.Size = new System.Drawing.Size(120, 24);

@@ -661,7 +661,7 @@ namespace IxtaVik.Options
 			// 
 			// titleBoldCheckBox
 			// 
-			this.titleBoldCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.formatBindingSource, "TitleBold", true));
+			this.titleBoldCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.formatBindingSource, "TitleBold", true));
 			this.titleBoldCheckBox.Location = new System.Drawing.Point(166, 68);
 			this.titleBoldCheckBox.Name = "titleBoldCheckBox";
 			this.titleBoldCheckBox.Size = new System.Drawing.Size(121, 24);
@@ -669,7 +669,7 @@ namespace IxtaVik.Options
 			// 
 			// titleItalicCheckBox
 			// 
-			this.titleItalicCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.formatBindingSource, "TitleItalic", true));
+			this.titleItalicCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.formatBindingSource, "TitleItalic", true));
 			this.titleItalicCheckBox.Location = new System.Drawing.Point(166, 97);
 			this.titleItalicCheckBox.Name = "titleItalicCheckBox";
 			this.titleItalicCheckBox.Size = new System.Drawing.Size(121, 24);
@@ -742,7 +742,7 @@ namespace IxtaVik.Options
 			// 
 			// commentsBoldCheckBox
 			// 
-			this.commentsBoldCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.formatBindingSource, "CommentsBold", true));
+			this.commentsBoldCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.formatBindingSource, "CommentsBold", true));
 			this.commentsBoldCheckBox.Location = new System.Drawing.Point(166, 68);
 			this.commentsBoldCheckBox.Name = "commentsBoldCheckBox";
 			this.commentsBoldCheckBox.Size = new System.Drawing.Size(121, 24);
@@ -750,7 +750,7 @@ namespace IxtaVik.Options
 			// 
 			// commentsItalicCheckBox
 			// 
-			this.commentsItalicCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.formatBindingSource, "CommentsItalic", true));
+			this.commentsItalicCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.formatBindingSource, "CommentsItalic", true));
 			this.commentsItalicCheckBox.Location = new System.Drawing.Point(166, 97);
 			this.commentsItalicCheckBox.Name = "commentsItalicCheckBox";
 			this.commentsItalicCheckBox.Size = new System.Drawing.Size(121, 24);
@@ -852,7 +852,7 @@ namespace IxtaVik.Options
 			// 
 			// gridHeaderBoldCheckBox
 			// 
-			this.gridHeaderBoldCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.formatBindingSource, "GridHeaderBold", true));
+			this.gridHeaderBoldCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.formatBindingSource, "GridHeaderBold", true));
 			this.gridHeaderBoldCheckBox.Location = new System.Drawing.Point(166, 70);
 			this.gridHeaderBoldCheckBox.Name = "gridHeaderBoldCheckBox";
 			this.gridHeaderBoldCheckBox.Size = new System.Drawing.Size(121, 24);
@@ -860,7 +860,7 @@ namespace IxtaVik.Options
 			// 
 			// gridHeaderItalicCheckBox
 			// 
-			this.gridHeaderItalicCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.formatBindingSource, "GridHeaderItalic", true));
+			this.gridHeaderItalicCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.formatBindingSource, "GridHeaderItalic", true));
 			this.gridHeaderItalicCheckBox.Location = new System.Drawing.Point(166, 100);
 			this.gridHeaderItalicCheckBox.Name = "gridHeaderItalicCheckBox";
 			this.gridHeaderItalicCheckBox.Size = new System.Drawing.Size(121, 24);
@@ -893,7 +893,7 @@ namespace IxtaVik.Options
 			// 
 			// gridDetailBoldCheckBox
 			// 
-			this.gridDetailBoldCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.formatBindingSource, "GridDetailBold", true));
+			this.gridDetailBoldCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.formatBindingSource, "GridDetailBold", true));
 			this.gridDetailBoldCheckBox.Location = new System.Drawing.Point(166, 235);
 			this.gridDetailBoldCheckBox.Name = "gridDetailBoldCheckBox";
 			this.gridDetailBoldCheckBox.Size = new System.Drawing.Size(121, 24);
@@ -901,7 +901,7 @@ namespace IxtaVik.Options
 			// 
 			// gridDetailItalicCheckBox
 			// 
-			this.gridDetailItalicCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.formatBindingSource, "GridDetailItalic", true));
+			this.gridDetailItalicCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.formatBindingSource, "GridDetailItalic", true));
 			this.gridDetailItalicCheckBox.Location = new System.Drawing.Point(166, 265);
 			this.gridDetailItalicCheckBox.Name = "gridDetailItalicCheckBox";
 			this.gridDetailItalicCheckBox.Size = new System.Drawing.Size(121, 24);
@@ -973,7 +973,7 @@ namespace IxtaVik.Options
 			// 
 			// footnoteBoldCheckBox
 			// 
-			this.footnoteBoldCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.formatBindingSource, "FootnoteBold", true));
+			this.footnoteBoldCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.formatBindingSource, "FootnoteBold", true));
 			this.footnoteBoldCheckBox.Location = new System.Drawing.Point(166, 68);
 			this.footnoteBoldCheckBox.Name = "footnoteBoldCheckBox";
 			this.footnoteBoldCheckBox.Size = new System.Drawing.Size(121, 24);
@@ -981,7 +981,7 @@ namespace IxtaVik.Options
 			// 
 			// footnoteItalicCheckBox
 			// 
-			this.footnoteItalicCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.formatBindingSource, "FootnoteItalic", true));
+			this.footnoteItalicCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.formatBindingSource, "FootnoteItalic", true));
 			this.footnoteItalicCheckBox.Location = new System.Drawing.Point(166, 97);
 			this.footnoteItalicCheckBox.Name = "footnoteItalicCheckBox";
 			this.footnoteItalicCheckBox.Size = new System.Drawing.Size(121, 24);
@@ -1011,7 +1011,7 @@ namespace IxtaVik.Options
 			// 
 			// embedImagesCheckBox
 			// 
-			this.embedImagesCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("CheckState", this.formatBindingSource, "EmbedImages", true));
+			this.embedImagesCheckBox.DataBindings.Add(new System.Windows.Forms.Binding("Checked", this.formatBindingSource, "EmbedImages", true));
 			this.embedImagesCheckBox.Location = new System.Drawing.Point(165, 14);
 			this.embedImagesCheckBox.Name = "embedImagesCheckBox";
 			this.embedImagesCheckBox.Size = new System.Drawing.Size(104, 24);

@@ -1,0 +1,204 @@
+/*
+ * The query window (issue 4): connect through the connection dialog, run SQL on MariaDB, see the
+ * results, save and reopen, and output in each type; then the rules these rest on. A window reports
+ * back through BeginInvoke, so the tests pump messages until it has done.
+ */
+using System;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using IxtaVik.Defs;
+using Xunit;
+
+namespace IxtaVik.Tests
+{
+    public class QueryTests
+    {
+        public const string MySqlString = "Server=127.0.0.1;Port=3306;Database=ixtavik_test;Uid=ixtavik;Pwd=ixtavik;SslMode=None;CommandInterceptors=IxtaVik.Tests.QueryMariaDbCollations,IxtaVik.Tests";
+
+        public QueryTests()
+        {
+            Program.CheckConfigFiles();
+        }
+
+        /// <summary>Pumps messages until Done is true or the seconds have passed, and returns Done.</summary>
+        public static bool Pump(Func<bool> Done, int Seconds = 30)
+        {
+            DateTime until = DateTime.Now.AddSeconds(Seconds);
+            while (!Done() && DateTime.Now < until)
+            {
+                Application.DoEvents();
+                System.Threading.Thread.Sleep(5);
+            }
+            Application.DoEvents();
+            return Done();
+        }
+
+        public static T Find<T>(Control Parent, string Name) where T : Control
+        {
+            return (T)Parent.Controls.Find(Name, true)[0];
+        }
+
+        /// <summary>The connection dialog's answer when the type is picked and the string typed.</summary>
+        public static MITARIXConnection Connect(string Type, string ConnectionString)
+        {
+            using (frmConnect dialog = new frmConnect())
+            {
+                dialog.Show();
+                Find<ComboBox>(dialog, "cbbType").SelectedItem = Type;
+                Find<TextBox>(dialog, "txtConnectionString").Text = ConnectionString;
+                Find<Button>(dialog, "btnOK").PerformClick();
+                return dialog.Connection;
+            }
+        }
+
+        /// <summary>Shows the window and waits until its connection attempt has ended.</summary>
+        public static T Open<T>(T Query) where T : frmQuery
+        {
+            Query.Show();
+            Assert.True(Pump(() => !Query.mitarix.IsBusy));
+            return Query;
+        }
+
+        /// <summary>Runs the editor's text as F5 does and waits for the run to end.</summary>
+        public static void Run(frmQuery Query, string SQL)
+        {
+            Query.editor.Text = SQL;
+            Query.DoRunCommand();
+            Assert.True(Pump(() => !Query.mitarix.IsBusy));
+        }
+
+        /// <summary>The Open in item with the text given.</summary>
+        public static ToolStripItem Item(frmQuery Query, string Text)
+        {
+            return Query.ddOpenIn.DropDownItems.Cast<ToolStripItem>().First(i => i.Text == Text);
+        }
+
+        [Fact]
+        public void MySqlWindowRunsBatchesReportsErrorsAndCancels()
+        {
+            using (frmQuery query = Open(new frmQueryMYSQL(Connect("MySQL", MySqlString))))
+            {
+                Assert.True(query.mitarix.IsConnected, query.txtText.Text);
+                Assert.Equal("SQL", query.editor.Document.LanguageKey);
+
+                Run(query, "select 1 as n union select 2\nGO\nselect * from no_such_table\nGO\nselect 'x' as s");
+                Assert.Equal(2, query.pnlGrid.Controls.Count);
+                Assert.Equal(2, ((DataGridView)query.pnlGrid.Controls[1]).Rows.Count);
+                Assert.Contains("2 row(s) returned", query.txtText.Text);
+                Assert.Contains("1 row(s) returned", query.txtText.Text);
+                Assert.Contains("no_such_table", query.txtText.Text);
+                Assert.Equal("Error", query.mitarix.Status);
+
+                // Cancelled during the first batch, the run ends before the second.
+                query.editor.Text = "select sleep(2) as s\nGO\nselect 'later' as t";
+                query.DoRunCommand();
+                Pump(() => false, 1);
+                query.barQuery.Items["btnCancel"].PerformClick();
+                Assert.True(Pump(() => !query.mitarix.IsBusy));
+                Assert.Equal("Cancelled", query.mitarix.Status);
+                Assert.Equal(1, query.pnlGrid.Controls.Count);
+                Assert.True(query.barQuery.Items["btnRun"].Enabled);
+            }
+        }
+
+        [Fact]
+        public void EachOutputIsWrittenAndOpenedInTheChosenApplication()
+        {
+            string log = Path.GetTempFileName();
+            string app = Path.Combine(Path.GetTempPath(), "ixtavik-open.sh");
+            File.WriteAllText(app, "#!/bin/sh\necho \"$1\" >> " + log + "\n");
+            System.Diagnostics.Process.Start("chmod", "+x " + app).WaitForExit();
+            ConfiguredApps apps = new ConfiguredApps();
+            apps.Application.AddApplicationRow("Recorder", app);
+            apps.WriteXml(Program.ConfigPath + @"\APPSDefinitions\defaultAPPS.xml");
+            // What each file starts with, or holds.
+            string[,] outputs = { { "HTML", "<html>", "Ann" }, { "PDF", "%PDF", "" }, { "Word", "{\\rtf", "Ann" },
+                { "Excel", "\u00D0\u00CF\u0011\u00E0", "" }, { "CSV", "", "Ann" }, { "Text", "", "Ann" } };
+
+            using (frmQuery query = Open(new frmQueryMYSQL(Connect("MySQL", MySqlString))))
+            {
+                query.InitOpenInMenu();
+                Run(query, "select 1 as Id, 'Ann' as Name");
+                for (int i = 0; i < outputs.GetLength(0); i++)
+                {
+                    query.cbbOutput.SelectedItem = outputs[i, 0];
+                    int opened = File.ReadAllLines(log).Length;
+                    Item(query, "Recorder").PerformClick();
+                    Assert.True(Pump(() => File.ReadAllLines(log).Length > opened), outputs[i, 0] + ": " + query.txtText.Text);
+                    string content = File.ReadAllText(File.ReadAllLines(log).Last(), System.Text.Encoding.Default);
+                    Assert.StartsWith(outputs[i, 1], content);
+                    Assert.Contains(outputs[i, 2], content);
+                }
+
+                Item(query, "Other...").PerformClick();
+                Assert.True(Pump(() => !query.mitarix.IsBusy));
+                Assert.Contains("shell32", query.txtText.Text);
+            }
+        }
+
+        /// <summary>Answers the next connection dialog: Answer gets it once it is shown.</summary>
+        public static void AnswerConnect(Action<frmConnect> Answer)
+        {
+            Timer timer = new Timer { Interval = 50 };
+            timer.Tick += delegate
+            {
+                frmConnect dialog = Application.OpenForms.OfType<frmConnect>().FirstOrDefault(f => f.Visible);
+                if (dialog == null) return;
+                timer.Stop();
+                Answer(dialog);
+            };
+            timer.Start();
+        }
+
+        /// <summary>An item of the File menu of the main window.</summary>
+        public static ToolStripMenuItem MenuItem(frmMain Main, string Name)
+        {
+            return (ToolStripMenuItem)((ToolStripMenuItem)Main.MainMenuStrip.Items["mnuFile"]).DropDownItems[Name];
+        }
+
+        [Fact]
+        public void SavedQueryReopensFromTheRecentListWithItsConnectionAndMeta()
+        {
+            string file = Path.Combine(Path.GetTempPath(), "ixtavik-saved.sql");
+            string preselected = null;
+            // The main window is not shown: its Load is where the licence is checked.
+            using (frmMain main = new frmMain())
+            {
+                AnswerConnect(dialog =>
+                {
+                    Find<ComboBox>(dialog, "cbbType").SelectedItem = "MySQL";
+                    Find<TextBox>(dialog, "txtConnectionString").Text = MySqlString;
+                    Find<Button>(dialog, "btnOK").PerformClick();
+                });
+                MenuItem(main, "mnuFileNew").PerformClick();
+                frmQuery query = main.MdiChildren.OfType<frmQueryMYSQL>().Single();
+                query.editor.Text = "select 'Ann' as Name";
+                query.m_MetaForm.dsMeta.ResultsetMeta.Rows.Add(1, "People", "All of them", "The end");
+                query.FullFilePath = file;
+                query.Save();
+                Assert.False(query.HasChanges());
+                query.Close();
+
+                AnswerConnect(dialog =>
+                {
+                    preselected = Find<ComboBox>(dialog, "cbbRecent").Text + " / " + Find<ComboBox>(dialog, "cbbType").Text;
+                    Find<Button>(dialog, "btnOK").PerformClick();
+                });
+                MenuItem(main, "menuRecentFiles").DropDownItems[0].PerformClick();
+                query = main.MdiChildren.OfType<frmQueryMYSQL>().Single();
+                Assert.Equal("Server=127.0.0.1;Port=3306;Database=ixtavik_test;Uid=ixtavik;SslMode=None;CommandInterceptors=IxtaVik.Tests.QueryMariaDbCollations,IxtaVik.Tests / MySQL", preselected);
+                Assert.Equal("select 'Ann' as Name", query.editor.Text);
+                Assert.False(query.HasChanges());
+                Assert.True(Pump(() => !query.mitarix.IsBusy));
+                Run(query, query.editor.Text);
+                string html = File.ReadAllText(query.tabOutput.TabPages["tpgHTML"].ToolTipText);
+                Assert.Contains("People", html);
+                Assert.Contains("All of them", html);
+                Assert.Contains("The end", html);
+                query.Close();
+            }
+        }
+    }
+}
