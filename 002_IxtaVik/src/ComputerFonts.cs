@@ -16,10 +16,7 @@ namespace IxtaVik
 
         public ComputerFonts()
         {
-            using (InstalledFontCollection fonts = new InstalledFontCollection())
-            {
-                m_Fonts = fonts.Families;
-            }
+            m_Fonts = new InstalledFontCollection().Families;
         }
 
         /// <summary>

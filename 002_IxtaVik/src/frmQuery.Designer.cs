@@ -299,6 +299,7 @@ namespace IxtaVik
             this.Controls.Add(this.barQuery);
             this.Name = "frmQuery";
             this.Text = "Query";
+            this.FormClosing += new System.Windows.Forms.FormClosingEventHandler(this.frmQuery_FormClosing);
             this.barQuery.ResumeLayout(false);
             this.barQuery.PerformLayout();
             this.scQuery.Panel1.ResumeLayout(false);

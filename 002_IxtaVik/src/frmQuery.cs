@@ -444,10 +444,14 @@ namespace IxtaVik
 
         /// <summary>
         /// A running worker reports to this form, so it is cancelled and waited for before the
-        /// form goes; then the connection is closed.
+        /// form goes, while its handle still takes the worker's messages; then the connection is
+        /// closed. Runs when the form closes, and when it is disposed without closing.
         /// </summary>
         private void CloseConnection()
         {
+            // Without a handle, as when the main window is disposed first, nothing can arrive.
+            if (!IsHandleCreated)
+                return;
             if (mitarix.IsBusy)
             {
                 mitarix.Cancel();
@@ -576,6 +580,11 @@ namespace IxtaVik
             ReadOptions();
         }
 
+
+        private void frmQuery_FormClosing(object sender, FormClosingEventArgs e)
+        {
+            CloseConnection();
+        }
         #endregion
     }
 }

@@ -163,9 +163,14 @@ namespace IxtaVik.Tests
         {
             string file = Path.Combine(Path.GetTempPath(), "ixtavik-saved.sql");
             string preselected = null;
-            // The main window is not shown: its Load is where the licence is checked.
+            // Behind the licence: its state is set here, and the licence splash of Load is left out.
+            License license = new License("SAQ");
+            license.Key.LicenseType = "Community";
+            Program.SAQLicense = license;
             using (frmMain main = new frmMain())
             {
+                main.Load -= (EventHandler)Delegate.CreateDelegate(typeof(EventHandler), main, "frmMain_Load");
+                main.Show();
                 AnswerConnect(dialog =>
                 {
                     Find<ComboBox>(dialog, "cbbType").SelectedItem = "MySQL";

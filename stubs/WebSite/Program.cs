@@ -1,5 +1,5 @@
-// Stand-in for the PeldeLia.com web site, not the real site: runs Site on 127.0.0.1 until Enter is
-// pressed or the process is ended. Usage: WebSite.exe [port], port 8580 by default (the program's
+// Stand-in for the PeldeLia.com web site, not the real site: runs Site on 127.0.0.1 until the process
+// is ended. Usage: WebSite.exe [port], port 8580 by default (the program's
 // settings point there).
 using System;
 using System.Threading;

@@ -53,7 +53,7 @@ namespace IxtaVik.Options
             // 
             // nudCommandTimeout
             // 
-            this.nudCommandTimeout.Location = new Point(220, 18);
+            this.nudCommandTimeout.Location = new Point(240, 18);
             this.nudCommandTimeout.Maximum = new decimal(new int[] { 86400, 0, 0, 0 });
             this.nudCommandTimeout.Name = "nudCommandTimeout";
             this.nudCommandTimeout.Size = new Size(80, 20);
@@ -68,7 +68,7 @@ namespace IxtaVik.Options
             // 
             // txtBatchSeparator
             // 
-            this.txtBatchSeparator.Location = new Point(220, 44);
+            this.txtBatchSeparator.Location = new Point(240, 44);
             this.txtBatchSeparator.Name = "txtBatchSeparator";
             this.txtBatchSeparator.Size = new Size(80, 20);
             this.txtBatchSeparator.TabIndex = 1;
