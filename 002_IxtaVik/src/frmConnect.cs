@@ -23,13 +23,13 @@ namespace IxtaVik
         private static readonly string[,] ConnectionTypes = {
             {"Microsoft SQL Server", "SqlClient"},
             {"Microsoft SQL Server MDF", "SqlClient"},
-            {"Microsoft Access", "OleDb"},
+            {"Microsoft Access", "Odbc"},
             {"Oracle", "OracleClient"},
             {"MySQL", "Connector/Net 5.0"},
             {"IBM DB2", "IBM .NET Data Provider"},
             {"DBase", "Odbc"},
             {"Text", "Odbc"},
-            {"Excel", "OleDb"},
+            {"Excel", "Odbc"},
             {"Active Directory", "OleDb"}};
 
         private ucConnection m_Panel;

@@ -221,14 +221,14 @@ namespace IxtaVik
         }
 
         /// <summary>
-        /// Deactivating then reactivating the sender re-raises MdiChildActivate, so PrepareQuery
-        /// and UpdateFormsState run again after a query window's Text changes.
+        /// PrepareQuery and UpdateFormsState run again after a query window's Text changes, as
+        /// MdiChildActivate runs them.
         /// </summary>
         void query_TextChanged(object sender, EventArgs e)
         {
-            // hack to force a reset of the form state and visibility  :(
-            ActivateMdiChild(null);
-            ActivateMdiChild(sender as Form);
+            // force a reset of the form state and visibility
+            PrepareQuery();
+            UpdateFormsState();
         }
 
         /// <summary>

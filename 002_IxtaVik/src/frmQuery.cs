@@ -8,7 +8,8 @@
  * PDF, Word, Excel) when that is embedded. Open in renders the last run again in the chosen type
  * and opens the file in a configured application, or the shell's Open With chooser. The window
  * saves the editor text as a .sql file and its meta data (connection, titles, comments,
- * footnotes) as a sibling .meta file.
+ * footnotes) as a sibling .meta file. The editor's font comes from defaultEDITOR.xml; when the
+ * options are saved, the window reads its definitions again.
  */
 using System;
 using System.Collections.Generic;
@@ -579,7 +580,6 @@ namespace IxtaVik
             LoadEditorFont();
             ReadOptions();
         }
-
 
         private void frmQuery_FormClosing(object sender, FormClosingEventArgs e)
         {

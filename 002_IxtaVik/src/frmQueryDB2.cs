@@ -1,7 +1,8 @@
 /*
- * A query window on a IBM DB2 database (through the IBM .NET Data Provider), built on the shared query form; when its Load event
- * fires, it reads the embedded SQL language definition from resources and loads it into the
- * editor. All query behaviour and the connection object come from the base frmQuery.
+ * A query window on an IBM DB2 database (through the IBM .NET Data Provider), built on the shared
+ * query form; when its Load event fires, it reads the embedded SQL language definition from
+ * resources and loads it into the editor. All query behaviour and the connection object come from
+ * the base frmQuery.
  */
 using System;
 using System.Windows.Forms;

@@ -1,7 +1,7 @@
 /*
- * A query window on a Excel workbook (through OleDb), built on the shared query form; when its Load event
- * fires, it reads the embedded SQL language definition from resources and loads it into the
- * editor. All query behaviour and the connection object come from the base frmQuery.
+ * A query window on an Excel workbook (through Odbc), built on the shared query form; when its
+ * Load event fires, it reads the embedded SQL language definition from resources and loads it into
+ * the editor. All query behaviour and the connection object come from the base frmQuery.
  */
 using System;
 using System.Windows.Forms;

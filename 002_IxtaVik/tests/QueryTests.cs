@@ -6,7 +6,6 @@
 using System;
 using System.IO;
 using System.Linq;
-using System.Reflection;
 using System.Windows.Forms;
 using IxtaVik.Defs;
 using Xunit;
@@ -158,19 +157,35 @@ namespace IxtaVik.Tests
             return (ToolStripMenuItem)((ToolStripMenuItem)Main.MainMenuStrip.Items["mnuFile"]).DropDownItems[Name];
         }
 
+        /// <summary>
+        /// The main window behind the licence: its state is set here, and the licence splash of
+        /// Load is left out.
+        /// </summary>
+        public static frmMain ShowMain()
+        {
+            License license = new License("SAQ");
+            license.Key.LicenseType = "Community";
+            Program.SAQLicense = license;
+            frmMain main = new frmMain();
+            main.Load -= (EventHandler)Delegate.CreateDelegate(typeof(EventHandler), main, "frmMain_Load");
+            main.Show();
+            return main;
+        }
+
+        /// <summary>Closes the query windows with File > Close All, then the main window.</summary>
+        public static void CloseAll(frmMain Main)
+        {
+            MenuItem(Main, "mnuFileCloseAll").PerformClick();
+            Main.Close();
+        }
+
         [Fact]
         public void SavedQueryReopensFromTheRecentListWithItsConnectionAndMeta()
         {
             string file = Path.Combine(Path.GetTempPath(), "ixtavik-saved.sql");
             string preselected = null;
-            // Behind the licence: its state is set here, and the licence splash of Load is left out.
-            License license = new License("SAQ");
-            license.Key.LicenseType = "Community";
-            Program.SAQLicense = license;
-            using (frmMain main = new frmMain())
+            using (frmMain main = ShowMain())
             {
-                main.Load -= (EventHandler)Delegate.CreateDelegate(typeof(EventHandler), main, "frmMain_Load");
-                main.Show();
                 AnswerConnect(dialog =>
                 {
                     Find<ComboBox>(dialog, "cbbType").SelectedItem = "MySQL";
@@ -202,7 +217,56 @@ namespace IxtaVik.Tests
                 Assert.Contains("People", html);
                 Assert.Contains("All of them", html);
                 Assert.Contains("The end", html);
-                query.Close();
+                CloseAll(main);
+            }
+        }
+
+        [Fact]
+        public void EachTypeOpensItsWindowWhichReportsTheProvidersError()
+        {
+            string[,] types = { { "Microsoft SQL Server", "frmQueryMSSQL", "Data Source=127.0.0.1,1;User ID=sa;Password=x;Connect Timeout=2" },
+                { "Microsoft Access", "frmQueryACCESS", "Driver={Microsoft Access Driver (*.mdb)};DBQ=none.mdb" },
+                { "IBM DB2", "frmQueryDB2", "Database=none" }, { "DBase", "frmQueryDBASE", "Driver={Microsoft dBase Driver (*.dbf)};DBQ=/tmp" },
+                { "Text", "frmQueryTEXT", "Driver={Microsoft Text Driver (*.txt; *.csv)};DBQ=/tmp" }, { "Excel", "frmQueryEXCEL", "Driver={Microsoft Excel Driver (*.xls)};DBQ=none.xls" } };
+            // Oracle and Active Directory are left out: Mono's OracleClient and OleDb objects throw
+            // from their finalizers, which ends the test run.
+            using (frmMain main = ShowMain())
+            {
+                for (int i = 0; i < types.GetLength(0); i++)
+                {
+                    AnswerConnect(dialog =>
+                    {
+                        Find<ComboBox>(dialog, "cbbType").SelectedItem = types[i, 0];
+                        Find<TextBox>(dialog, "txtConnectionString").Text = types[i, 2];
+                        Find<Button>(dialog, "btnOK").PerformClick();
+                    });
+                    MenuItem(main, "mnuFileNew").PerformClick();
+                    frmQuery query = (frmQuery)main.ActiveMdiChild;
+                    Assert.Equal(types[i, 1], query.GetType().Name);
+                    Assert.True(Pump(() => !query.mitarix.IsBusy));
+                    Assert.False(query.mitarix.IsConnected);
+                    Assert.NotEqual("", query.txtText.Text.Trim());
+                }
+                // The SQL Server window's database dropdown, SPID and user labels.
+                frmQuery sqlServer = main.MdiChildren.OfType<frmQueryMSSQL>().Single();
+                Assert.Single(sqlServer.barQuery.Items.OfType<ToolStripComboBox>(), c => c != sqlServer.cbbOutput);
+                Assert.Contains(sqlServer.ssQuery.Items.Cast<ToolStripItem>(), l => l.ToolTipText == "SQL Server SPID");
+                Assert.Contains(sqlServer.ssQuery.Items.Cast<ToolStripItem>(), l => l.ToolTipText == "SQL Server user");
+
+                // The MDF panel builds its string from the file and the login.
+                AnswerConnect(dialog =>
+                {
+                    Find<ComboBox>(dialog, "cbbType").SelectedItem = "Microsoft SQL Server MDF";
+                    Find<TextBox>(dialog, "txtMDFPath").Text = "/tmp/none.mdf";
+                    Find<Button>(dialog, "btnOK").PerformClick();
+                });
+                MenuItem(main, "mnuFileNew").PerformClick();
+                frmQuery mdf = (frmQuery)main.ActiveMdiChild;
+                Assert.IsType<frmQueryMSSQL>(mdf);
+                Assert.EndsWith("none.mdf - trusted", mdf.Text);
+                Assert.True(Pump(() => !mdf.mitarix.IsBusy, 60));
+                Assert.NotEqual("", mdf.txtText.Text.Trim());
+                CloseAll(main);
             }
         }
     }
