@@ -870,8 +870,12 @@ Public Class ResultsetsNET
         ' Raised once, from the worker thread, after all batches.
         RaiseEvent RowsReturnedChanged()
         ' Issued even when every batch completed; the reader is then closed if an Abort left it
-        ' open.
-        m_Cmd.Cancel()
+        ' open. A provider may refuse it (a closed connection, a command that timed out); that is
+        ' not the run's result.
+        Try
+            m_Cmd.Cancel()
+        Catch 'Ignore any errors
+        End Try
         If Not m_Reader Is Nothing Then
             If Not m_Reader.IsClosed Then
                 m_Reader.Close()

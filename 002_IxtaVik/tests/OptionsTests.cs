@@ -140,7 +140,7 @@ namespace IxtaVik.Tests
                     Edit(Find<NumericUpDown>(Open(dialog, "ndRTF"), "titleFontSizeNumericUpDown"), c => c.Value = 20);
                     Edit(Find<CheckBox>(Open(dialog, "ndExcel"), "gridHeaderBoldCheckBox"), c => c.Checked = false);
                     Edit(Find<TextBox>(Open(dialog, "ndCSV"), "txtDefaultSep"), c => c.Text = ";");
-                    Edit(Find<NumericUpDown>(Open(dialog, "ndConnection"), "nudCommandTimeout"), c => c.Value = 1);
+                    Edit(Find<NumericUpDown>(Open(dialog, "ndConnection"), "nudCommandTimeout"), c => c.Value = 2);
                     List<string> boxes = Answer("OK");
                     Find<Button>(dialog, "btnSave").PerformClick();
                     Assert.Equal(new[] { "Success" }, boxes);
@@ -167,9 +167,9 @@ namespace IxtaVik.Tests
             // The command timeout is given to the commands of the next connection.
             using (frmQuery query = QueryTests.Open(new frmQueryMYSQL(QueryTests.Connect("MySQL", QueryTests.MySqlString))))
             {
-                QueryTests.Run(query, "select sleep(5)");
+                QueryTests.Run(query, "select sleep(4)");
                 Assert.Contains("Fatal error encountered during command execution", query.txtText.Text);
-                Assert.True(query.mitarix.LastActionDuration < TimeSpan.FromSeconds(5));
+                Assert.True(query.mitarix.LastActionDuration < TimeSpan.FromSeconds(4));
             }
         }
 

@@ -14,7 +14,7 @@ namespace IxtaVik.Tests
 {
     public class QueryTests
     {
-        public const string MySqlString = "Server=127.0.0.1;Port=3306;Database=ixtavik_test;Uid=ixtavik;Pwd=ixtavik;SslMode=None;CommandInterceptors=IxtaVik.Tests.QueryMariaDbCollations,IxtaVik.Tests";
+        public const string MySqlString = "Server=127.0.0.1;Port=3306;Database=ixtavik_test;Uid=ixtavik;Pwd=ixtavik";
 
         public QueryTests()
         {
@@ -99,6 +99,16 @@ namespace IxtaVik.Tests
                 Assert.Equal("Cancelled", query.mitarix.Status);
                 Assert.Equal(1, query.pnlGrid.Controls.Count);
                 Assert.True(query.barQuery.Items["btnRun"].Enabled);
+
+                // A run in a window whose connection failed reports the provider's error.
+                using (frmQuery failed = Open(new frmQueryMYSQL(Connect("MySQL", MySqlString + "x"))))
+                {
+                    Run(failed, "select 1");
+                    Assert.Equal("Error", failed.mitarix.Status);
+                    Assert.Contains("Connection must be valid and open", failed.txtText.Text);
+                }
+                Run(query, "select 'next' as n");
+                Assert.Equal("Idle", query.mitarix.Status);
             }
         }
 
@@ -208,7 +218,7 @@ namespace IxtaVik.Tests
                 });
                 MenuItem(main, "menuRecentFiles").DropDownItems[0].PerformClick();
                 query = main.MdiChildren.OfType<frmQueryMYSQL>().Single();
-                Assert.Equal("Server=127.0.0.1;Port=3306;Database=ixtavik_test;Uid=ixtavik;SslMode=None;CommandInterceptors=IxtaVik.Tests.QueryMariaDbCollations,IxtaVik.Tests / MySQL", preselected);
+                Assert.Equal("Server=127.0.0.1;Port=3306;Database=ixtavik_test;Uid=ixtavik / MySQL", preselected);
                 Assert.Equal("select 'Ann' as Name", query.editor.Text);
                 Assert.False(query.HasChanges());
                 Assert.True(Pump(() => !query.mitarix.IsBusy));
