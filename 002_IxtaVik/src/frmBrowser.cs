@@ -121,6 +121,7 @@ namespace IxtaVik
             this.Controls.Add(this.pnlControls);
             this.Controls.Add(this.barBrowser);
             this.Name = "frmBrowser";
+            this.FormClosed += new System.Windows.Forms.FormClosedEventHandler(this.frmBrowser_FormClosed);
             this.Text = "PeldeLia.com";
             this.barBrowser.ResumeLayout(false);
             this.barBrowser.PerformLayout();
@@ -166,6 +167,15 @@ namespace IxtaVik
         private void btnAction_Click(object sender, EventArgs e)
         {
             this.Close();
+        }
+
+        /// <summary>
+        /// As a window of the main form closes, its toolbar leaves the main form's panel.
+        /// </summary>
+        private void frmBrowser_FormClosed(object sender, FormClosedEventArgs e)
+        {
+            if (MdiParent is frmMain)
+                (MdiParent as frmMain).CleanUpBrowser(this);
         }
     }
 }

@@ -79,6 +79,7 @@ namespace IxtaVik
             this.Controls.Add(this.lvFeatures);
             this.Controls.Add(this.barFeature);
             this.Name = "frmFeature";
+            this.FormClosed += new System.Windows.Forms.FormClosedEventHandler(this.frmFeature_FormClosed);
             this.Text = "Feature Licensing";
             this.ResumeLayout(false);
             this.PerformLayout();
@@ -139,6 +140,15 @@ namespace IxtaVik
             {
                 Program.ShowError(ex.Message);
             }
+        }
+
+        /// <summary>
+        /// As a window of the main form closes, its toolbar leaves the main form's panel.
+        /// </summary>
+        private void frmFeature_FormClosed(object sender, FormClosedEventArgs e)
+        {
+            if (MdiParent is frmMain)
+                (MdiParent as frmMain).CleanUpFeature(this);
         }
     }
 }

@@ -468,16 +468,19 @@ namespace IxtaVik
         }
 
         /// <summary>
-        /// Removes only this window's own toolbar before refreshing menus.
+        /// Removes only this window's own toolbar before refreshing menus. The child left active
+        /// gets its toolbar here too, as Mono raises no MdiChildActivate when a child closes.
         /// </summary>
         private void query_Disposed(object sender, EventArgs e)
         {
             CleanUpQuery(sender as frmQuery);
+            PrepareQuery();
             UpdateFormsState();
         }
 
         private void form_Disposed(object sender, EventArgs e)
         {
+            PrepareQuery();
             UpdateFormsState();
         }
 
@@ -623,17 +626,22 @@ namespace IxtaVik
             // point (91, 0).
             CleanUpToolbar();
             Point point = GetLastToolStripPoint();
-            // Any other active child, or none, leaves only barMain on the panel.
+            // Any other active child, or none, leaves only barMain on the panel. A strip joins
+            // undocked, at its own width: Mono puts one still docked across its window, and so
+            // too wide for barMain's row, in a row of its own.
             if (ActiveMdiChild is frmQuery)
             {
+                (ActiveMdiChild as frmQuery).barQuery.Dock = DockStyle.None;
                 this.toolStripContainer1.TopToolStripPanel.Join((ActiveMdiChild as frmQuery).barQuery, point);
             }
             else if (ActiveMdiChild is frmBrowser)
             {
+                (ActiveMdiChild as frmBrowser).barBrowser.Dock = DockStyle.None;
                 this.toolStripContainer1.TopToolStripPanel.Join((ActiveMdiChild as frmBrowser).barBrowser, point);
             }
             else if (ActiveMdiChild is frmFeature)
             {
+                (ActiveMdiChild as frmFeature).barFeature.Dock = DockStyle.None;
                 this.toolStripContainer1.TopToolStripPanel.Join((ActiveMdiChild as frmFeature).barFeature, point);
             }
 

@@ -232,6 +232,41 @@ namespace IxtaVik.Tests
         }
 
         [Fact]
+        public void ChildToolbarsJoinBesideTheMainToolbarAndLeaveWithTheirWindow()
+        {
+            Program.SAQFeatures = new Features("SAQ");
+            using (frmMain main = ShowMain())
+            {
+                ToolStripPanel panel = main.toolStripContainer1.TopToolStripPanel;
+                Control barMain = panel.Controls["barMain"];
+                Func<string, string, ToolStripItem> menu = (Menu, Name) => ((ToolStripMenuItem)main.MainMenuStrip.Items[Menu]).DropDownItems[Name];
+                // The second window opens after the first has closed.
+                for (int i = 0; i < 2; i++)
+                {
+                    AnswerConnect(dialog =>
+                    {
+                        Find<ComboBox>(dialog, "cbbType").SelectedItem = "MySQL";
+                        Find<TextBox>(dialog, "txtConnectionString").Text = MySqlString;
+                        Find<Button>(dialog, "btnOK").PerformClick();
+                    });
+                    MenuItem(main, "mnuFileNew").PerformClick();
+                    frmQuery query = (frmQuery)main.ActiveMdiChild;
+                    Assert.True(Pump(() => !query.mitarix.IsBusy));
+                    Assert.True(query.barQuery.Visible);
+                    Assert.Equal(barMain.Top, query.barQuery.Top);
+                    Assert.True(query.barQuery.Left >= barMain.Right && query.barQuery.Bottom <= panel.Height);
+                    if (i == 0) query.Close();
+                }
+
+                menu("mnuHelp", "mnuFeature").PerformClick();
+                Assert.Equal(barMain.Top, ((frmFeature)main.ActiveMdiChild).barFeature.Top);
+                menu("mnuWindow", "mnuCloseAllWindows").PerformClick();
+                Assert.Equal(new[] { barMain }, panel.Controls.Cast<Control>());
+                main.Close();
+            }
+        }
+
+        [Fact]
         public void EachTypeOpensItsWindowWhichReportsTheProvidersError()
         {
             string[,] types = { { "Microsoft SQL Server", "frmQueryMSSQL", "Data Source=127.0.0.1,1;User ID=sa;Password=x;Connect Timeout=2" },
