@@ -1,7 +1,8 @@
 // Stand-in for the PeldeLia.com web site and its SAQ web service, not the real site: a plain
-// HttpListener on 127.0.0.1 serving the pages the program opens (Hello.htm, panel.aspx,
-// ReportBug.aspx, LinkManager.aspx, Purchase.aspx, Feature.aspx, the registration page) and a SOAP
-// endpoint whose licence and feature calls always refuse. The registration page never gives a key.
+// HttpListener on 127.0.0.1 serving the pages the program opens (Hello.htm, panel.aspx, which is
+// also the home page, ReportBug.aspx, LinkManager.aspx, Purchase.aspx, Feature.aspx, the
+// registration page) and a SOAP endpoint whose licence and feature calls always refuse. The
+// registration page never gives a key.
 using System;
 using System.IO;
 using System.Net;
@@ -55,7 +56,7 @@ namespace WebSite
             string body;
             if (path == "/hello.htm")
                 body = Page("Hello", "<p>Hello</p>");
-            else if (path == "/panel.aspx")
+            else if (path == "/panel.aspx" || path == "/")
                 body = Page("PeldeLia Query", "<p>PeldeLia Query on this machine. <a id=\"links_act\" href=\"LinkManager.aspx?cat=panel\">Links</a></p>");
             else if (path == "/reportbug.aspx")
                 body = Page("Report a Bug", "<form><p>Describe the bug:</p><textarea id=\"txtBug\" rows=\"8\" cols=\"60\"></textarea><p>Reports are not sent anywhere from this site.</p></form>");
