@@ -2,10 +2,12 @@
  * The window of a query where the title, comments and footnote of each result are edited, one row
  * per result numbered by QueryNum (1 for the first result table). dsMeta is the query's .meta
  * data: the query window saves it beside the .sql file and hands its ResultsetMeta table to
- * ResultsetsNET, whose outputs print them. Edits raise MetaChanged.
+ * ResultsetsNET, whose outputs print them. Edits reach the table as the window closes and raise
+ * MetaChanged.
  */
 using System;
 using System.Data;
+using System.Linq;
 using System.Windows.Forms;
 
 namespace IxtaVik
@@ -43,8 +45,48 @@ namespace IxtaVik
                 m_dsMeta.AcceptChanges();
                 m_dsMeta.ResultsetMeta.RowChanged += new DataRowChangeEventHandler(ResultsetMeta_Changed);
                 m_dsMeta.ResultsetMeta.RowDeleted += new DataRowChangeEventHandler(ResultsetMeta_Changed);
-                grdMeta.DataSource = m_dsMeta.ResultsetMeta;
+                // The grid holds a copy of the rows while the window is open: bound to the table,
+                // Mono's grid adds an empty row and loses the rows typed after the first.
+                if (grdMeta.Columns.Count == 0)
+                    foreach (DataColumn column in m_dsMeta.ResultsetMeta.Columns)
+                        grdMeta.Columns[grdMeta.Columns.Add(column.ColumnName, column.ColumnName)].ValueType = column.DataType;
             }
+        }
+
+        /// <summary>
+        /// The grid shows the table's rows each time the window opens.
+        /// </summary>
+        private void frmMeta_VisibleChanged(object sender, EventArgs e)
+        {
+            if (!Visible)
+                return;
+            grdMeta.Rows.Clear();
+            foreach (DataRow row in m_dsMeta.ResultsetMeta.Select())
+                grdMeta.Rows.Add(row.ItemArray);
+        }
+
+        /// <summary>
+        /// The grid's rows, the one still being edited too, go back into the table as the window
+        /// closes: a row changes only where its values differ, and rows taken out are deleted.
+        /// </summary>
+        private void frmMeta_FormClosing(object sender, FormClosingEventArgs e)
+        {
+            grdMeta.EndEdit();
+            DataRow[] rows = m_dsMeta.ResultsetMeta.Select();
+            int index = 0;
+            foreach (DataGridViewRow gridRow in grdMeta.Rows)
+            {
+                if (gridRow.IsNewRow)
+                    continue;
+                object[] values = gridRow.Cells.Cast<DataGridViewCell>().Select(c => c.Value ?? DBNull.Value).ToArray();
+                if (index >= rows.Length)
+                    m_dsMeta.ResultsetMeta.Rows.Add(values);
+                else if (string.Join("\t", values) != string.Join("\t", rows[index].ItemArray))
+                    rows[index].ItemArray = values;
+                index++;
+            }
+            for (; index < rows.Length; index++)
+                rows[index].Delete();
         }
 
         private void ResultsetMeta_Changed(object sender, DataRowChangeEventArgs e)
@@ -82,6 +124,8 @@ namespace IxtaVik
             this.ShowInTaskbar = false;
             this.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent;
             this.Text = "Titles, Comments and Footnotes";
+            this.VisibleChanged += new System.EventHandler(this.frmMeta_VisibleChanged);
+            this.FormClosing += new System.Windows.Forms.FormClosingEventHandler(this.frmMeta_FormClosing);
             ((System.ComponentModel.ISupportInitialize)(this.grdMeta)).EndInit();
             this.ResumeLayout(false);
         }

@@ -113,6 +113,47 @@ namespace IxtaVik.Tests
         }
 
         [Fact]
+        public void TitlesTypedInTheTitlesWindowReachTheOutput()
+        {
+            using (frmQuery query = Open(new frmQueryMYSQL(Connect("MySQL", MySqlString))))
+            {
+                string[,] typed = { { "1", "People", "All people", "End of people" }, { "2", "Codes", "The codes", "End of codes" } };
+                DataGridView grid = Find<DataGridView>(query.m_MetaForm, "grdMeta");
+                // Each cell is typed and left for the next, as Tab does; the last is still being
+                // edited when the window closes.
+                Action<bool> showTitles = Type =>
+                {
+                    Timer timer = new Timer { Interval = 50 };
+                    timer.Tick += delegate
+                    {
+                        timer.Stop();
+                        for (int cell = 0; Type && cell < typed.Length; cell++)
+                        {
+                            grid.CurrentCell = grid[cell % 4, cell / 4];
+                            grid.BeginEdit(true);
+                            grid.EditingControl.Text = typed[cell / 4, cell % 4];
+                        }
+                        query.m_MetaForm.Close();
+                    };
+                    timer.Start();
+                    query.barQuery.Items["btnMeta"].PerformClick();
+                };
+                showTitles(true);
+                query.cbbOutput.SelectedItem = "HTML";
+                Run(query, "select 1 as a\nGO\nselect 2 as b");
+                Assert.Contains("<P class='title'>People</P><P class='comments'>All people</P>", query.mitarix.OutputString);
+                Assert.Contains("<P class='title'>Codes</P><P class='comments'>The codes</P>", query.mitarix.OutputString);
+                Assert.Contains("<P class='Footnote'>End of codes</P>", query.mitarix.OutputString);
+
+                // Opened and closed again without edits, the titles stay unchanged.
+                query.m_MetaForm.dsMeta.AcceptChanges();
+                showTitles(false);
+                Assert.Null(query.m_MetaForm.dsMeta.ResultsetMeta.GetChanges());
+                Assert.Equal(2, query.m_MetaForm.dsMeta.ResultsetMeta.Rows.Count);
+            }
+        }
+
+        [Fact]
         public void EachOutputIsWrittenAndOpenedInTheChosenApplication()
         {
             string log = Path.GetTempFileName();
