@@ -52,6 +52,24 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub RunOnAConnectionThatFailedReportsTheProvidersError()
+        Using f As Form = NewCaller()
+            Dim rs As New ResultsetsNET, errors As New List(Of String)
+            rs.ConfigManager = New CfgsNET(ConfigRoot)
+            rs.InitDataAccess("Connector/Net 5.0")
+            rs.InitCaller(f)
+            AddHandler rs.DBErrorChanged, Sub() errors.Add(rs.LastError)
+            rs.BeginOpen(rs.ConfigManager.Conn.GetAttributeString("ConnectionString").Replace("Pwd=ixtavik", "Pwd=wrong"))
+            WaitIdle(rs)
+            Assert.False(rs.IsConnected)
+            ' The provider refuses the closing Cancel too; the run still ends with the batch's error.
+            Execute(rs, "SELECT 1")
+            Assert.Equal("Error", rs.Status)
+            Assert.Equal({"Connection must be valid and open."}, errors.ToArray)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CfgNetTypedGettersAndErrors()
         Dim root As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString)
         Directory.CreateDirectory(Path.Combine(root, "RULESDefinitions"))
