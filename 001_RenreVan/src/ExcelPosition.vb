@@ -17,8 +17,9 @@ Public Class ExcelPosition
     Public Sub New(ByVal DefaultRowHeight As Integer, ByVal DefaultColumnWidth As Integer, ByVal ColumnRatio As Single, ByVal RowRatio As Single)
         Me.m_ColumnRatio = ColumnRatio
         Me.m_RowRatio = RowRatio
-        Me.m_DefaultRowHeight = CInt(DefaultRowHeight / Me.m_RowRatio)
-        Me.m_DefaultColumnWidth = CInt(DefaultColumnWidth / Me.m_ColumnRatio)
+        ' Kept in sheet units, as NextRow and NextColumn take them; they divide by the ratio.
+        Me.m_DefaultRowHeight = DefaultRowHeight
+        Me.m_DefaultColumnWidth = DefaultColumnWidth
     End Sub
 
     Public Function GetWidthInExcelUnits(ByVal Pixels As Single) As Single

@@ -124,7 +124,7 @@ Public Class HTMLGen
                 If Text = "" Then
                     Text = Text & "&nbsp;"
                 ElseIf Trim(Text) = "" Then
-                    Text = Text & Replace(Text, " ", "&nbsp;")
+                    Text = Replace(Text, " ", "&nbsp;")
                 End If
                 Me.NewCell(Text, "class='dt" & Pageclass & " col" & ColNum & "'")
                 ColNum = ColNum + 1

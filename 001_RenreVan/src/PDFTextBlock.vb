@@ -103,7 +103,8 @@ Friend Class PDFTextBlock
         End If
 
         cLines = 0
-        LineWidth = CType(Int(LineWidth / (FontSize * 0.6)), Integer)
+        ' A width narrower than one character still takes one, so the text is always consumed.
+        LineWidth = Math.Max(1, CType(Int(LineWidth / (FontSize * 0.6)), Integer))
 
         Do While Len(sText) > 0
             'if linewidth is greater than the length of the string

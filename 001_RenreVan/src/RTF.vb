@@ -57,14 +57,14 @@ Friend Class RTF
         m_Content = m_Content & "}{\info {\author PeldeLiaMail}{\company www.PeldeLia.com}}"
         ' A value of zero equals Nothing for Double, so a zero margin or paper size leaves its
         ' control out and the reader's default applies. For example, MarginLeft 1 gives \margl1440
-        ' and 0.75 gives \margl1080.
+        ' and 0.75 gives \margl1080; twips are whole numbers, so 0.33 gives \margl475.
         m_Content = m_Content _
-            & IIf(MarginLeft <> Nothing, "\margl" & (CDbl(MarginLeft) * 1440), "") _
-            & IIf(MarginRight <> Nothing, "\margr" & (CDbl(MarginRight) * 1440), "") _
-            & IIf(MarginTop <> Nothing, "\margt" & (CDbl(MarginTop) * 1440), "") _
-            & IIf(MarginBottom <> Nothing, "\margb" & (CDbl(MarginBottom) * 1440), "") _
-            & IIf(PaperWidth <> Nothing, "\paperw" & (CDbl(PaperWidth) * 1440), "") _
-            & IIf(PaperHeight <> Nothing, "\paperh" & (CDbl(PaperHeight) * 1440), "") _
+            & IIf(MarginLeft <> Nothing, "\margl" & CInt(CDbl(MarginLeft) * 1440), "") _
+            & IIf(MarginRight <> Nothing, "\margr" & CInt(CDbl(MarginRight) * 1440), "") _
+            & IIf(MarginTop <> Nothing, "\margt" & CInt(CDbl(MarginTop) * 1440), "") _
+            & IIf(MarginBottom <> Nothing, "\margb" & CInt(CDbl(MarginBottom) * 1440), "") _
+            & IIf(PaperWidth <> Nothing, "\paperw" & CInt(CDbl(PaperWidth) * 1440), "") _
+            & IIf(PaperHeight <> Nothing, "\paperh" & CInt(CDbl(PaperHeight) * 1440), "") _
             & IIf(IsLandscape, "\landscape", "")
         Dim table As RTFTableType
         ' Each table is written as title, comments, rows, then footnote, and three empty
@@ -234,12 +234,23 @@ Friend Class RTF
     ''' <summary>
     ''' Returns the on and off controls around the text with one leading space. For example, bold
     ''' only with "Sales" gives "\b Sales\b0". Plain text gives " Sales", where the space only ends
-    ''' the preceding control word.
+    ''' the preceding control word. Backslashes and braces in the text are escaped, and characters
+    ''' past ASCII become \uN? with N as a signed 16-bit number, so "C:\é" gives " C:\\\u233?".
     ''' </summary>
     Private Function GetFormatted(ByRef Value As String, ByRef IsBold As Boolean, ByRef IsItalic As Boolean) As String
         Dim Content As String
+        Dim Text As New System.Text.StringBuilder
+        For Each c As Char In Value
+            If c = "\" Or c = "{" Or c = "}" Then
+                Text.Append("\" & c)
+            ElseIf AscW(c) > 127 Then
+                Text.Append("\u" & (AscW(c) - IIf(AscW(c) > 32767, 65536, 0)) & "?")
+            Else
+                Text.Append(c)
+            End If
+        Next
         Content = IIf(IsBold, "\b", "") _
-            & IIf(IsItalic, "\i", "") & " " & Value _
+            & IIf(IsItalic, "\i", "") & " " & Text.ToString _
             & IIf(IsBold, "\b0", "") _
             & IIf(IsItalic, "\i0", "")
         Return (Content)

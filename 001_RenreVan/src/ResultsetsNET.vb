@@ -562,32 +562,39 @@ Public Class ResultsetsNET
             End Try
         End If
 
-        Select Case ThreadStatus
-            Case ThreadStatuses.Success
-                UpdateStatus("Idle")
-                Select Case Message
-                    Case "Query"
-                        RaiseEvent QueryCompleted()
-                        ' Metadata is refreshed synchronously on the UI thread, after
-                        ' QueryCompleted handlers have run.
-                        ExecuteMetaSQL()
-                    Case "Output"
-                        RaiseEvent OutputGenerated()
-                    ' Opening and closing both report this tag, so handlers must read IsConnected;
-                    ' after a close, ExecuteMetaSQL returns at once because the connection is not
-                    ' open.
-                    Case "Connection"
-                        RaiseEvent IsConnectedChanged()
-                        ExecuteMetaSQL()
-                End Select
-            Case ThreadStatuses.Failure
-                UpdateStatus("Error")
-                ' An empty message keeps the previous LastError, such as text set by SendDBError
-                ' during the batch.
-                If Message <> "" Then UpdateLastError(Message)
-            Case ThreadStatuses.Cancelled
-                UpdateStatus("Cancelled")
-        End Select
+        ' A metadata query that fails after a run or an open is reported as the run's error, and
+        ' busy is still cleared below.
+        Try
+            Select Case ThreadStatus
+                Case ThreadStatuses.Success
+                    UpdateStatus("Idle")
+                    Select Case Message
+                        Case "Query"
+                            RaiseEvent QueryCompleted()
+                            ' Metadata is refreshed synchronously on the UI thread, after
+                            ' QueryCompleted handlers have run.
+                            ExecuteMetaSQL()
+                        Case "Output"
+                            RaiseEvent OutputGenerated()
+                        ' Opening and closing both report this tag, so handlers must read IsConnected;
+                        ' after a close, ExecuteMetaSQL returns at once because the connection is not
+                        ' open.
+                        Case "Connection"
+                            RaiseEvent IsConnectedChanged()
+                            ExecuteMetaSQL()
+                    End Select
+                Case ThreadStatuses.Failure
+                    UpdateStatus("Error")
+                    ' An empty message keeps the previous LastError, such as text set by SendDBError
+                    ' during the batch.
+                    If Message <> "" Then UpdateLastError(Message)
+                Case ThreadStatuses.Cancelled
+                    UpdateStatus("Cancelled")
+            End Select
+        Catch ex As Exception
+            UpdateStatus("Error")
+            UpdateLastError(ex.Message)
+        End Try
 
         ' Busy is cleared last, so IsBusyChanged handlers see the final Status and LastError.
         m_IsBusy = False
@@ -827,14 +834,15 @@ Public Class ResultsetsNET
 
                         ' Also reached after a row-returning result, by which point NextResult has
                         ' already moved the reader on; any value above -1 posts an affected-count
-                        ' message.
+                        ' message, and the reader only moves on here when it is not on a
+                        ' row-returning result, which the next pass reads.
                         If m_Reader.RecordsAffected > -1 Then
                             m_RecordsAffected = m_Reader.RecordsAffected
                             RaiseEvent RecordsEffectedChanged()
                             m_Caller.BeginInvoke(SendDBMessageCall, m_RecordsAffected.ToString & " record(s) affected")
 
                             'Abort loop if no more results are returned by reader
-                            If Not m_Reader.IsClosed AndAlso m_Reader.NextResult = False Then
+                            If Not m_Reader.IsClosed AndAlso m_Reader.VisibleFieldCount = 0 AndAlso m_Reader.NextResult = False Then
                                 Exit Do
                             End If
                         End If
@@ -1243,7 +1251,7 @@ Public Class ResultsetsNET
         sSepLen = Len(sDefSep)
         ' Both modes read the qualifier and QualifyAll from the CSV settings, although only
         ' delimited mode uses them.
-        sDefQualifier = m_ConfigManager.Csv.GetAttributeString("DefaultQualifier", ",", "", False)
+        sDefQualifier = m_ConfigManager.Csv.GetAttributeString("DefaultQualifier", """", "", False)
         bQualifyAll = m_ConfigManager.Csv.GetAttributeBoolean("QualifyAll", True, "", False)
 
         'Get col lengths
@@ -1801,7 +1809,8 @@ Public Class ResultsetsNET
                     LenRow.Item(iExcelFoundNewCol.ColumnName & "___IsArray") = 1
                 Else
                     thisCount = Len(UtilsNET.IsNll(thsRow.Item(iExcelFoundNewCol), ""))
-                    LenRow.Item(iExcelFoundNewCol.ColumnName & "___IsArray") = 0
+                    ' A null keeps the flag that binary values in other rows set.
+                    If Not IsDBNull(thsRow.Item(iExcelFoundNewCol)) Then LenRow.Item(iExcelFoundNewCol.ColumnName & "___IsArray") = 0
                 End If
 
                 ' Keeps the running maximum: values of length 3, 7 and 5 leave 7.

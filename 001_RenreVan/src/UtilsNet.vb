@@ -62,6 +62,7 @@ Module UtilsNET
         Dim imageConvert As New System.Drawing.ImageConverter
         Dim bit As Drawing.Bitmap = imageConvert.ConvertFrom(content)
         bit.Save(FileName)
+        bit.Dispose()
         CreateAndSaveImage = FileName
     End Function
 

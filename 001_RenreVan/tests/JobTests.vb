@@ -33,6 +33,16 @@ Public Class JobTests
             Assert.Equal("Error", rs.Status)
             Assert.Equal(1, completed)
 
+            ' After a row-changing statement, both row-returning results of the batch are kept.
+            Execute(rs, "CREATE TEMPORARY TABLE t (x INT)" & vbCrLf & "GO" & vbCrLf & "UPDATE t SET x = 1; SELECT 1 AS a; SELECT 2 AS b")
+            Assert.Equal({"a", "b"}, rs.Tables.Cast(Of DataTable).Select(Function(t) t.Columns(0).ColumnName))
+
+            ' A failing metadata query ends the run as an error, no longer busy.
+            rs.MetaSQL = "SELECT * FROM no_such_meta"
+            Execute(rs, "SELECT 1")
+            Assert.Equal("Error", rs.Status)
+            Assert.StartsWith("Error generating meta SQL: ", rs.LastError)
+
             rs.BeginClose()
             WaitIdle(rs)
             Assert.False(rs.IsConnected)
@@ -69,6 +79,10 @@ Public Class JobTests
                 Assert.Contains("RenreVan", lines(0))
                 Assert.Contains("- Page 1 out of 1 -", lines)
             Next
+            ' A line narrower than one title character still takes one character a line.
+            rs.ConfigManager.Pdf.Tables("Doc").Rows(0)("Margins") = "72,72,303,303"
+            Dim narrow() As String = Array.ConvertAll(PdfText(Render(rs, "PDF")).Split(ChrW(10)), Function(l) l.Trim)
+            Assert.Equal({"P", "e", "o", "p", "l", "e"}, narrow.SkipWhile(Function(l) l <> "P").Take(6))
         End Using
     End Sub
 
@@ -92,6 +106,10 @@ Public Class JobTests
     <Fact>
     Public Sub CsvOutput()
         Using f As Form = NewCaller()
+            ' With no settings the fields are quoted and separated by commas.
+            Dim rs As ResultsetsNET = Report(f)
+            rs.ConfigManager.Csv.Tables("Doc").Rows.Clear()
+            Assert.StartsWith("People" & vbCrLf & vbCrLf & "All people" & vbCrLf & vbCrLf & """Id"",""Name"",""Note""" & vbCrLf, Render(rs, "CSV"))
             Assert.Equal("People" & vbCrLf & vbCrLf & "All people" & vbCrLf & vbCrLf &
                          """Id"";""Name"";""Note""" & vbCrLf &
                          """1"";""Ann"";""a """"q""""""" & vbCrLf &
@@ -106,12 +124,16 @@ Public Class JobTests
     <Fact>
     Public Sub WordOutput()
         Using f As Form = NewCaller()
-            Dim rtf As String = Render(Report(f), "Word")
+            Dim rs As ResultsetsNET = Report(f)
+            rs.ResultsetMeta.Rows(1)("Title") = "C:\{Zürich}"
+            rs.ConfigManager.Doc.Tables("Format").Rows(0)("MarginLeft") = "0.33"
+            Dim rtf As String = Render(rs, "Word")
             Assert.StartsWith("{\rtf\ansi\deff0 {\fonttbl{\f0 Arial;}", rtf)
             Assert.Contains("\paperw12240\paperh15840\pard\cf0\f0\chcbpat7\fs28\b People\b0\par\par\pard\cf1\f1\chcbpat8\fs20\i All people\i0\par\par", rtf)
             Assert.Contains("\pard\intbl \b Note\b0\cell", rtf)
             Assert.Contains("\pard\intbl  Ann\cell" & vbCrLf & "\pard\intbl  a ""q""\cell", rtf)
-            Assert.Contains("\pard\par\pard\cf4\f4\chcbpat9\fs14 End of people\pard\par\par\par\pard\cf0\f0\chcbpat7\fs28\b Codes\b0", rtf)
+            Assert.Contains("\pard\par\pard\cf4\f4\chcbpat9\fs14 End of people\pard\par\par\par\pard\cf0\f0\chcbpat7\fs28\b C:\\\{Z\u252?rich\}\b0", rtf)
+            Assert.Contains("\margl475\margr1440", rtf)
             Assert.EndsWith("}", rtf)
         End Using
     End Sub
@@ -142,6 +164,10 @@ Public Class JobTests
             Assert.Equal(1, book.GetAllPictures().Count)
             Dim logo = CType(CType(book.GetSheet("Codes").DrawingPatriarch, HSSFPatriarch).Children(0).Anchor, HSSFClientAnchor)
             Assert.Equal({1, 3, 1, 3}, {logo.Col1, logo.Row1, logo.Col2, logo.Row2})
+            ' The default row height and column width move the position by the same as given ones.
+            Dim pos As New ExcelPosition(300, 2048, 32, 15)
+            pos.NextRow() : pos.NextColumn()
+            Assert.Equal({20.0F, 64.0F}, {pos.TopPosition, pos.LeftPosition})
         End Using
     End Sub
 
