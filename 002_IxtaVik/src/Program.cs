@@ -63,8 +63,8 @@ namespace IxtaVik
         }
         public static Bitmap GetImageFromFile (string File)
         {
-            Icon myIcon = System.Drawing.Icon.ExtractAssociatedIcon (File);
-            return  myIcon.ToBitmap ();
+            using (Icon myIcon = System.Drawing.Icon.ExtractAssociatedIcon (File))
+                return  myIcon.ToBitmap ();
         }
         public static void ShowOpenWith(string File)
         {

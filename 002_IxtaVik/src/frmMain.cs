@@ -65,6 +65,12 @@ namespace IxtaVik
         // opens a connection window then opens the query window
         private void NewQueryWindow(String FileName)
         {
+            // A file moved or deleted since it was listed is reported, and no window opens.
+            if (FileName != "" && !File.Exists(FileName))
+            {
+                Program.ShowError("The file " + FileName + " was not found.");
+                return;
+            }
             // Created even for blank queries; it is handed to the query window only when a file is
             // loaded.
             dsMeta MetaData = new dsMeta();
@@ -902,11 +908,11 @@ namespace IxtaVik
                 // remove the click event handlers
                 foreach (HtmlElement el in doc.All)
                 {
-                    // Handlers on elements whose Id ends with "_act" are detached before the
-                    // browser moves.
+                    // Handlers on elements whose Id contains "_act", the ones given el_Click, are
+                    // detached before the browser moves.
                     if (el.Id != null)
                     {
-                        if (el.Id.EndsWith("_act"))
+                        if (el.Id.IndexOf("_act") > -1)
                         {
                             el.Click -= new HtmlElementEventHandler(el_Click);
                         }

@@ -180,6 +180,18 @@ namespace IxtaVik
             }
         }
 
+        /// <summary>
+        /// Panes parked in node Tags are off the panel, so disposing the form does not reach them.
+        /// </summary>
+        private void DisposeTreePanes(TreeNodeCollection Nodes)
+        {
+            foreach (TreeNode node in Nodes)
+            {
+                if (node.Tag is Control) (node.Tag as Control).Dispose();
+                DisposeTreePanes(node.Nodes);
+            }
+        }
+
         private bool HasChangesTree(object Parent)
         {
             TreeNodeCollection nodes = null;

@@ -17,6 +17,7 @@ namespace IxtaVik
             {
                 components.Dispose();
             }
+            if (disposing) DisposeTreePanes(trvSections.Nodes);
             base.Dispose(disposing);
         }
 

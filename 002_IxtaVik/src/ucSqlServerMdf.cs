@@ -96,9 +96,8 @@ namespace IxtaVik
                 ht.Add("Trusted", this.radTrusted.Checked.ToString());
                 ht.Add("EnterManually", this.chkEnterManually.Checked.ToString());
                 ht.Add("Username", this.txtUsername.Text);
-                // The password comes from the inherited m_Password rather than the text box. The
-                // setter never reads it back, so after a restore m_Password keeps whatever it held
-                // before.
+                // The password comes from the inherited m_Password rather than the text box; the
+                // setter puts it back in the box, which copies it into m_Password.
                 ht.Add("Password", m_Password);
                 ht.Add("Provider","SqlClient");
                 return ht;
@@ -107,13 +106,16 @@ namespace IxtaVik
             {
                 // Manual mode is restored first. The text assignments that follow fire
                 // TextChanged, and each one rebuilds the string under that mode. A missing
-                // "MdfPath" or "Username" key makes ToString throw, while a missing "Trusted" key
-                // converts to false and selects SQL login.
+                // "MdfPath", "Username" or "Password" key makes ToString throw, while a missing
+                // "Trusted" key converts to false and selects SQL login. Checked set from code
+                // raises no Click, so the credential boxes are enabled here.
                 this.chkEnterManually.Checked = Convert.ToBoolean(value["EnterManually"]);
                 this.txtMDFPath.Text = value["MdfPath"].ToString();
                 this.radTrusted.Checked = Convert.ToBoolean(value["Trusted"]);
                 this.radSQL.Checked = !Convert.ToBoolean(value["Trusted"]);
+                txtUsername.Enabled = txtPassword.Enabled = this.radSQL.Checked;
                 this.txtUsername.Text = value["Username"].ToString();
+                this.txtPassword.Text = value["Password"].ToString();
                 GenerateConnectionString();
             }
         }

@@ -226,6 +226,9 @@ namespace IxtaVik.Tests
                 { "ndEditor", p => Edit(Find<NumericUpDown>(p, "nudFontSize"), c => c.Value = 12) },
             };
             bool wordEmbed = Properties.Messages.Default.WordEmbed;
+            // With no definitions in its file, the HTML pane starts from a blank row and saving
+            // writes one.
+            File.WriteAllText(DefsFile("CSS"), "<CSS />");
             using (frmOptions dialog = ShowDialog())
             {
                 foreach (var edit in edits)
@@ -241,6 +244,7 @@ namespace IxtaVik.Tests
             }
             Properties.Messages.Default.WordEmbed = wordEmbed;
             Properties.Messages.Default.Save();
+            Assert.Equal("true", Saved("CSS", "Definitions", "EmbedImages"));
         }
 
         [Fact]

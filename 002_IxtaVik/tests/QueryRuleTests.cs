@@ -51,6 +51,13 @@ namespace IxtaVik.Tests
             Assert.StartsWith("Password=********;User ID=sa;", shownString.Text);
             Assert.StartsWith("Password=pw;User ID=sa;", mdf.ConnectionString);
 
+            // Restored from its saved parts, as a recent connection is, it gives the same string
+            // and its credential boxes can be filled in.
+            ucSqlServerMdf restored = Shown(new ucSqlServerMdf());
+            restored.ConnectionParts = mdf.ConnectionParts;
+            Assert.Equal(mdf.ConnectionString, restored.ConnectionString);
+            Assert.True(Find<TextBox>(restored, "txtUsername").Enabled && Find<TextBox>(restored, "txtPassword").Enabled);
+
             // Typed by hand, the string is valid without a path and gets the password back.
             Find<CheckBox>(mdf, "chkEnterManually").Checked = true;
             Find<TextBox>(mdf, "txtMDFPath").Text = "";

@@ -4,6 +4,7 @@
  * back through BeginInvoke, so the tests pump messages until it has done.
  */
 using System;
+using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Windows.Forms;
@@ -268,6 +269,24 @@ namespace IxtaVik.Tests
                 Assert.Contains("People", html);
                 Assert.Contains("All of them", html);
                 Assert.Contains("The end", html);
+
+                // Once the file is gone, the recent item reports it and opens no window.
+                query.Close();
+                File.Delete(file);
+                List<string> shown = new List<string>();
+                Timer timer = new Timer { Interval = 50 };
+                timer.Tick += delegate
+                {
+                    Form box = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Visible && (f is frmConnect || f.GetType().Name == "MessageBoxForm"));
+                    if (box == null) return;
+                    shown.Add(box.Text);
+                    box.Close();
+                };
+                timer.Start();
+                MenuItem(main, "menuRecentFiles").DropDownItems[0].PerformClick();
+                timer.Stop();
+                Assert.Equal(new[] { "Error" }, shown);
+                Assert.Empty(main.MdiChildren);
                 CloseAll(main);
             }
         }

@@ -23,7 +23,8 @@ namespace IxtaVik.Defs
             this.tableDefinitions.Columns.Add("Stylesheet", typeof(string));
             foreach (string name in new string[] { "IncludeStylesheet", "EncodeHTML", "EmbedImages" })
             {
-                this.tableDefinitions.Columns.Add(new DataColumn(name, typeof(bool), null, MappingType.Attribute));
+                // Off by default, so a new row gives its check boxes a value.
+                this.tableDefinitions.Columns.Add(new DataColumn(name, typeof(bool), null, MappingType.Attribute) { DefaultValue = false });
             }
         }
 

@@ -1146,6 +1146,7 @@ namespace IxtaVik.Options {
         }
 
         public bool HasChanges() {
+            doc.Tables[0].ColumnChanging -= new DataColumnChangeEventHandler(ucdocOptions_ColumnChanging);
             doc.Tables[0].ColumnChanging += new DataColumnChangeEventHandler(ucdocOptions_ColumnChanging);
             // Ends the open edit first, so a value still held in a control's pending edit is
             // counted by doc.HasChanges.

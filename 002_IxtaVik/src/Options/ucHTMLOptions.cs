@@ -29,6 +29,14 @@ namespace IxtaVik.Options
 
                     css.AcceptChanges();
                 }
+                // Without a file the bound controls get a blank row, accepted so that only edits
+                // count as changes and a first save writes the file.
+                if (definitionsBindingSource.Count == 0)
+                {
+                    definitionsBindingSource.AddNew();
+                    definitionsBindingSource.EndEdit();
+                    css.AcceptChanges();
+                }
             }
         }
 

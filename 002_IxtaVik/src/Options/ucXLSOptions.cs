@@ -147,6 +147,7 @@ namespace IxtaVik.Options
 
 		public bool HasChanges()
 		{
+			xls.Tables[0].ColumnChanging -= new DataColumnChangeEventHandler(ucXLSOptions_ColumnChanging);
 			xls.Tables[0].ColumnChanging += new DataColumnChangeEventHandler(ucXLSOptions_ColumnChanging);
 			// This commits pending control values so that edits not yet validated still count as
 			// changes.
