@@ -113,7 +113,7 @@ namespace IxtaVik
                 this.txtMDFPath.Text = value["MdfPath"].ToString();
                 this.radTrusted.Checked = Convert.ToBoolean(value["Trusted"]);
                 this.radSQL.Checked = !Convert.ToBoolean(value["Trusted"]);
-                txtUsername.Enabled = txtPassword.Enabled = this.radSQL.Checked;
+                this.txtUsername.Enabled = this.txtPassword.Enabled = this.radSQL.Checked;
                 this.txtUsername.Text = value["Username"].ToString();
                 this.txtPassword.Text = value["Password"].ToString();
                 GenerateConnectionString();

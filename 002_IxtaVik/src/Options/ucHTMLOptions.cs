@@ -29,8 +29,8 @@ namespace IxtaVik.Options
 
                     css.AcceptChanges();
                 }
-                // Without a file the bound controls get a blank row, accepted so that only edits
-                // count as changes and a first save writes the file.
+                // Without a definitions row (no file, or a file with none) the bound controls get a
+                // blank row, accepted so that only edits count as changes and a save writes it.
                 if (definitionsBindingSource.Count == 0)
                 {
                     definitionsBindingSource.AddNew();
