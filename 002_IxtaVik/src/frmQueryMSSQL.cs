@@ -49,14 +49,14 @@ namespace IxtaVik
         protected override void ReadOptions()
         {
             // Set batch separator
-            bool na = false;
+            bool decrypt = false;
             string attributeName = "BatchSeparator";
-            string elementPath = "";
-            string sectionName = "SqlServer";
+            string defaultValue = "";
+            string path = "SqlServer";
             try {
                 // The three strings are passed by ref, which is why they are locals and not
                 // literals.
-                mitarix.BatchSeparator = mitarix.ConfigManager.Conn.GetAttributeString(ref attributeName, ref elementPath, ref sectionName, ref na);
+                mitarix.BatchSeparator = mitarix.ConfigManager.Conn.GetAttributeString(ref attributeName, ref defaultValue, ref path, ref decrypt);
             } catch (Exception ex) {
                 // Only a missing configuration element falls back to GO, detected by the message
                 // prefix; any other failure is rethrown and aborts construction.
@@ -108,7 +108,7 @@ namespace IxtaVik
             // encoding before the editor parses it.
             this.editor.Document.LoadLanguageFromXml(myStream, 0);
 
-            this.mnuShowHideResults.ShortcutKeys = (System.Windows.Forms.Keys) System.Windows.Forms.Keys.R|System.Windows.Forms.Keys.Control;
+            this.mnuShowHideResults.ShortcutKeys = System.Windows.Forms.Keys.R|System.Windows.Forms.Keys.Control;
             this.mnuShowHideResults.ShowShortcutKeys = true;
         }
 
