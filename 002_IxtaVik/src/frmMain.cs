@@ -1037,7 +1037,7 @@ namespace IxtaVik
             // The startup list copies the recent menu texts in the same order, most recent first.
             foreach (ToolStripItem ts in menuRecentFiles.DropDownItems) 
             {
-                frmStartup.lstRecentConnections.Items.Add(ts.Text);
+                frmStartup.lstRecentFiles.Items.Add(ts.Text);
             }
 
             // Cancel opens nothing, No opens the selected recent file, Yes opens a blank query.
@@ -1046,7 +1046,7 @@ namespace IxtaVik
                 case DialogResult.Cancel:
                     return;
                 case DialogResult.No:
-                    NewQueryWindow(frmStartup.lstRecentConnections.SelectedItem.ToString());
+                    NewQueryWindow(frmStartup.lstRecentFiles.SelectedItem.ToString());
                     break;
                 case DialogResult.Yes:
                     FileNew();

@@ -1,6 +1,6 @@
 /*
  * Asked at start when there are recent files: Yes starts a new query, No opens the file selected
- * in lstRecentConnections (double-clicking a file does the same), Cancel opens nothing. The first
+ * in lstRecentFiles (double-clicking a file does the same), Cancel opens nothing. The first
  * file is selected when the dialog shows, and Open needs a selection.
  */
 using System;
@@ -11,7 +11,7 @@ namespace IxtaVik
     public class frmStartup : Form
     {
         private Label lblPrompt;
-        internal ListBox lstRecentConnections;
+        internal ListBox lstRecentFiles;
         private Button btnNew;
         private Button btnOpen;
         private Button btnCancel;
@@ -24,7 +24,7 @@ namespace IxtaVik
         private void InitializeComponent()
         {
             this.lblPrompt = new System.Windows.Forms.Label();
-            this.lstRecentConnections = new System.Windows.Forms.ListBox();
+            this.lstRecentFiles = new System.Windows.Forms.ListBox();
             this.btnNew = new System.Windows.Forms.Button();
             this.btnOpen = new System.Windows.Forms.Button();
             this.btnCancel = new System.Windows.Forms.Button();
@@ -37,14 +37,14 @@ namespace IxtaVik
             this.lblPrompt.Name = "lblPrompt";
             this.lblPrompt.Text = "Open a recent query or start a new one:";
             // 
-            // lstRecentConnections
+            // lstRecentFiles
             // 
-            this.lstRecentConnections.Location = new System.Drawing.Point(12, 28);
-            this.lstRecentConnections.Name = "lstRecentConnections";
-            this.lstRecentConnections.Size = new System.Drawing.Size(420, 160);
-            this.lstRecentConnections.TabIndex = 0;
-            this.lstRecentConnections.SelectedIndexChanged += new System.EventHandler(this.lstRecentConnections_SelectedIndexChanged);
-            this.lstRecentConnections.DoubleClick += new System.EventHandler(this.lstRecentConnections_DoubleClick);
+            this.lstRecentFiles.Location = new System.Drawing.Point(12, 28);
+            this.lstRecentFiles.Name = "lstRecentFiles";
+            this.lstRecentFiles.Size = new System.Drawing.Size(420, 160);
+            this.lstRecentFiles.TabIndex = 0;
+            this.lstRecentFiles.SelectedIndexChanged += new System.EventHandler(this.lstRecentFiles_SelectedIndexChanged);
+            this.lstRecentFiles.DoubleClick += new System.EventHandler(this.lstRecentFiles_DoubleClick);
             // 
             // btnNew
             // 
@@ -81,7 +81,7 @@ namespace IxtaVik
             this.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font;
             this.ClientSize = new System.Drawing.Size(444, 233);
             this.Controls.Add(this.lblPrompt);
-            this.Controls.Add(this.lstRecentConnections);
+            this.Controls.Add(this.lstRecentFiles);
             this.Controls.Add(this.btnNew);
             this.Controls.Add(this.btnOpen);
             this.Controls.Add(this.btnCancel);
@@ -99,19 +99,19 @@ namespace IxtaVik
 
         private void frmStartup_Load(object sender, EventArgs e)
         {
-            if (lstRecentConnections.Items.Count > 0 && lstRecentConnections.SelectedIndex < 0)
-                lstRecentConnections.SelectedIndex = 0;
-            btnOpen.Enabled = lstRecentConnections.SelectedIndex >= 0;
+            if (lstRecentFiles.Items.Count > 0 && lstRecentFiles.SelectedIndex < 0)
+                lstRecentFiles.SelectedIndex = 0;
+            btnOpen.Enabled = lstRecentFiles.SelectedIndex >= 0;
         }
 
-        private void lstRecentConnections_SelectedIndexChanged(object sender, EventArgs e)
+        private void lstRecentFiles_SelectedIndexChanged(object sender, EventArgs e)
         {
-            btnOpen.Enabled = lstRecentConnections.SelectedIndex >= 0;
+            btnOpen.Enabled = lstRecentFiles.SelectedIndex >= 0;
         }
 
-        private void lstRecentConnections_DoubleClick(object sender, EventArgs e)
+        private void lstRecentFiles_DoubleClick(object sender, EventArgs e)
         {
-            if (lstRecentConnections.SelectedIndex < 0)
+            if (lstRecentFiles.SelectedIndex < 0)
                 return;
             DialogResult = DialogResult.No;
             Close();

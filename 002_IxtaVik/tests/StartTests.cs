@@ -225,7 +225,7 @@ namespace IxtaVik.Tests
                     Call(main, "RefreshRecentFiles");
                     Call(main, "tmNewFile_Tick", null, null); } },
                 { () => Open<frmStartup>() != null, () => {
-                    note("startup " + Open<frmStartup>().lstRecentConnections.SelectedItem);
+                    note("startup " + Open<frmStartup>().lstRecentFiles.SelectedItem);
                     Find<Button>(Open<frmStartup>(), "btnCancel").PerformClick(); } },
                 // File > New asks for the connection; cancelled, it opens nothing.
                 { () => Open<frmStartup>() == null, () => Call(main, "mnuFileNew_Click", null, null) },
