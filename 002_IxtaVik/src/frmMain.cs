@@ -567,7 +567,7 @@ namespace IxtaVik
             }
 
             
-            frmSplash frmSplash = new frmSplash(true); ;
+            frmSplash frmSplash = new frmSplash(true);
 
             // initialize features
             Program.SAQFeatures = new Features("SAQ");
@@ -731,7 +731,6 @@ namespace IxtaVik
             // knows whether there are changes, while other children turn all save controls off.
             if (ActiveMdiChild is IAppForm)
             {
-                IAppForm form = ActiveMdiChild as IAppForm;
                 mnuFileSaveAs.Enabled = true;
             }
             else
@@ -990,7 +989,7 @@ namespace IxtaVik
 
             // A false result points the panel browser at Offline.htm in the current working
             // directory.
-            if (!bool.Parse(e.Result.ToString()))
+            if (!(bool)e.Result)
             {
                 m_WebPromo.Navigate(System.Environment.CurrentDirectory + @"\Offline.htm");
             }            
