@@ -59,14 +59,14 @@ namespace IxtaVik
         /// Checked is set from code. Trusted login needs no credentials, so both credential boxes
         /// are disabled.
         /// </summary>
-        private void radTrusted_CheckedChanged(object sender, System.EventArgs e)
+        private void radTrusted_Click(object sender, System.EventArgs e)
         {
             txtUsername.Enabled = false;
             txtPassword.Enabled = false;
             GenerateConnectionString();
         }
 
-        private void radSQL_CheckedChanged(object sender, System.EventArgs e)
+        private void radSQL_Click(object sender, System.EventArgs e)
         {
             txtUsername.Enabled = true;
             txtPassword.Enabled = true;
@@ -281,7 +281,7 @@ namespace IxtaVik
             this.radTrusted.TabStop = true;
             this.radTrusted.Text = "Trusted Connection";
             this.radTrusted.UseVisualStyleBackColor = true;
-            this.radTrusted.Click += new System.EventHandler(this.radTrusted_CheckedChanged);
+            this.radTrusted.Click += new System.EventHandler(this.radTrusted_Click);
             // 
             // radSQL
             // 
@@ -293,7 +293,7 @@ namespace IxtaVik
             this.radSQL.TabIndex = 4;
             this.radSQL.Text = "SQL Credentials";
             this.radSQL.UseVisualStyleBackColor = true;
-            this.radSQL.Click += new System.EventHandler(this.radSQL_CheckedChanged);
+            this.radSQL.Click += new System.EventHandler(this.radSQL_Click);
             // 
             // label3
             // 
