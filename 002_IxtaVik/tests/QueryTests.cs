@@ -1,5 +1,5 @@
 /*
- * The query window (issue 4): connect through the connection dialog, run SQL on MariaDB, see the
+ * The query window: connect through the connection dialog, run SQL on MariaDB, see the
  * results, save and reopen, and output in each type; then the rules these rest on. A window reports
  * back through BeginInvoke, so the tests pump messages until it has done.
  */

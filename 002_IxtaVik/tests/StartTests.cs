@@ -1,5 +1,5 @@
 /*
- * The start of the program (issue 3): the licence splash with no key, the main window behind the
+ * The start of the program: the licence splash with no key, the main window behind the
  * licence, and the rules these rest on (License.ParseKey, IsExpired, Features, the refusal of the
  * key service, recent files, Program.EncryptString). The licence check stays in force: no key is
  * made; tests that need a licensed state set Program.SAQLicense in test code. The stand-in web site
