@@ -1,5 +1,5 @@
 /*
- * The options dialog (issue 5): each section opens with its definitions, an edit is saved by Save
+ * The options dialog: each section opens with its definitions, an edit is saved by Save
  * or by Yes to the close prompt and used by the next output, and the rules the panes rest on.
  * Every test starts from the default definitions that the program writes on its first start.
  */
