@@ -231,8 +231,8 @@ namespace IxtaVik.Options
 			this.columnWidthPixelsTextBox = new System.Windows.Forms.TextBox();
 			this.embedImagesCheckBox = new System.Windows.Forms.CheckBox();
 			this.label1 = new System.Windows.Forms.Label();
-			System.Windows.Forms.Label titlefontSizeLabel = new System.Windows.Forms.Label();
-			System.Windows.Forms.Label titlefontNameLabel = new System.Windows.Forms.Label();
+			System.Windows.Forms.Label titleFontSizeLabel = new System.Windows.Forms.Label();
+			System.Windows.Forms.Label titleFontNameLabel = new System.Windows.Forms.Label();
 			System.Windows.Forms.Label titleBoldLabel = new System.Windows.Forms.Label();
 			System.Windows.Forms.Label titleItalicLabel = new System.Windows.Forms.Label();
 			System.Windows.Forms.Label titleColorLabel = new System.Windows.Forms.Label();
@@ -283,23 +283,23 @@ namespace IxtaVik.Options
 			this.tabPage5.SuspendLayout();
 			this.SuspendLayout();
 			// 
-			// titlefontSizeLabel
+			// titleFontSizeLabel
 			// 
-			titlefontSizeLabel.AutoSize = true;
-			titlefontSizeLabel.Location = new System.Drawing.Point(19, 19);
-			titlefontSizeLabel.Name = "titleFontSizeLabel";
-			titlefontSizeLabel.Size = new System.Drawing.Size(54, 13);
-			titlefontSizeLabel.TabIndex = 0;
-			titlefontSizeLabel.Text = "Font Size:";
+			titleFontSizeLabel.AutoSize = true;
+			titleFontSizeLabel.Location = new System.Drawing.Point(19, 19);
+			titleFontSizeLabel.Name = "titleFontSizeLabel";
+			titleFontSizeLabel.Size = new System.Drawing.Size(54, 13);
+			titleFontSizeLabel.TabIndex = 0;
+			titleFontSizeLabel.Text = "Font Size:";
 			// 
-			// titlefontNameLabel
+			// titleFontNameLabel
 			// 
-			titlefontNameLabel.AutoSize = true;
-			titlefontNameLabel.Location = new System.Drawing.Point(19, 47);
-			titlefontNameLabel.Name = "titleFontNameLabel";
-			titlefontNameLabel.Size = new System.Drawing.Size(62, 13);
-			titlefontNameLabel.TabIndex = 2;
-			titlefontNameLabel.Text = "Font Name:";
+			titleFontNameLabel.AutoSize = true;
+			titleFontNameLabel.Location = new System.Drawing.Point(19, 47);
+			titleFontNameLabel.Name = "titleFontNameLabel";
+			titleFontNameLabel.Size = new System.Drawing.Size(62, 13);
+			titleFontNameLabel.TabIndex = 2;
+			titleFontNameLabel.Text = "Font Name:";
 			// 
 			// titleBoldLabel
 			// 
@@ -590,9 +590,9 @@ namespace IxtaVik.Options
 			this.tabPage1.BackColor = System.Drawing.SystemColors.Control;
 			this.tabPage1.Controls.Add(this.ucColorPicker2);
 			this.tabPage1.Controls.Add(this.ucColorPicker1);
-			this.tabPage1.Controls.Add(titlefontSizeLabel);
+			this.tabPage1.Controls.Add(titleFontSizeLabel);
 			this.tabPage1.Controls.Add(this.titleFontSizeNumericUpDown);
-			this.tabPage1.Controls.Add(titlefontNameLabel);
+			this.tabPage1.Controls.Add(titleFontNameLabel);
 			this.tabPage1.Controls.Add(this.titleFontNameComboBox);
 			this.tabPage1.Controls.Add(titleBoldLabel);
 			this.tabPage1.Controls.Add(this.titleBoldCheckBox);
