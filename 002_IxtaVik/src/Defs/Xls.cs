@@ -47,9 +47,9 @@ namespace IxtaVik.Defs {
         public Xls() {
             this.BeginInit();
             this.InitClass();
-            System.ComponentModel.CollectionChangeEventHandler schemaChangedHandler1 = new System.ComponentModel.CollectionChangeEventHandler(this.SchemaChanged);
-            base.Tables.CollectionChanged += schemaChangedHandler1;
-            base.Relations.CollectionChanged += schemaChangedHandler1;
+            System.ComponentModel.CollectionChangeEventHandler schemaChangedHandler = new System.ComponentModel.CollectionChangeEventHandler(this.SchemaChanged);
+            base.Tables.CollectionChanged += schemaChangedHandler;
+            base.Relations.CollectionChanged += schemaChangedHandler;
             this.EndInit();
         }
         
@@ -761,7 +761,10 @@ namespace IxtaVik.Defs {
             [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
             public FormatRow AddFormatRow(decimal TitleFontSize, string TitleFontName, bool TitleBold, bool TitleItalic, string TitleColor, string TitleBackgroundColor, decimal CommentsFontSize, string CommentsFontName, bool CommentsBold, bool CommentsItalic, string CommentsColor, string CommentsBackgroundColor, decimal GridHeaderFontSize, string GridHeaderFontName, bool GridHeaderBold, bool GridHeaderItalic, string GridHeaderColor, string GridHeaderBackgroundColor, decimal GridDetailFontSize, string GridDetailFontName, bool GridDetailBold, bool GridDetailItalic, string GridDetailColor, string GridDetailBackgroundColor, decimal FootnoteFontSize, string FootnoteFontName, bool FootnoteBold, bool FootnoteItalic, string FootnoteColor, string FootnoteBackgroundColor, bool EmbedImages, decimal ColumnWidthPixels) {
                 FormatRow rowFormatRow = ((FormatRow)(this.NewRow()));
-                object[] columnValuesArray = new object[] {
+                // Assigning ItemArray converts and stores all 32 values on the still-detached row.
+                // The row joins the table only in Rows.Add after it, which raises the change
+                // events with action Add.
+                rowFormatRow.ItemArray = new object[] {
                         TitleFontSize,
                         TitleFontName,
                         TitleBold,
@@ -794,10 +797,6 @@ namespace IxtaVik.Defs {
                         FootnoteBackgroundColor,
                         EmbedImages,
                         ColumnWidthPixels};
-                // Assigning ItemArray converts and stores all 32 values on the still-detached row.
-                // The row joins the table only on the next line, which raises the change events
-                // with action Add.
-                rowFormatRow.ItemArray = columnValuesArray;
                 this.Rows.Add(rowFormatRow);
                 return rowFormatRow;
             }
