@@ -1146,15 +1146,15 @@ namespace IxtaVik.Options {
         }
 
         public bool HasChanges() {
-            doc.Tables[0].ColumnChanging -= new DataColumnChangeEventHandler(ucdocOptions_ColumnChanging);
-            doc.Tables[0].ColumnChanging += new DataColumnChangeEventHandler(ucdocOptions_ColumnChanging);
+            doc.Tables[0].ColumnChanging -= new DataColumnChangeEventHandler(ucDOCOptions_ColumnChanging);
+            doc.Tables[0].ColumnChanging += new DataColumnChangeEventHandler(ucDOCOptions_ColumnChanging);
             // Ends the open edit first, so a value still held in a control's pending edit is
             // counted by doc.HasChanges.
             CommitEndEdit();
             return doc.HasChanges();
         }
 
-        private void ucdocOptions_ColumnChanging(object sender, DataColumnChangeEventArgs e) {
+        private void ucDOCOptions_ColumnChanging(object sender, DataColumnChangeEventArgs e) {
         }
     }
 }
