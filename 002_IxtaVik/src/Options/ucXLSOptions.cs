@@ -82,9 +82,7 @@ namespace IxtaVik.Options
 
 		public ucXLSOptions()
 		{
-			/// <remarks>
-			/// Required for the Windows Form Designer support
-			/// </remarks>
+			// Required for the Windows Form Designer support
 			InitializeComponent();
 
 			// One font list feeds all five combo boxes, but each has its own binding source, so
