@@ -10,7 +10,7 @@ Friend Class PDFDoc
     Public HeaderLine2 As String
 
     Public Def As New PDFDef
-    Private m_PDFDef As CfgNET
+    Private m_Config As CfgNET
 
     Private m_DocDate As Date 'keeps track of the date the doc was created
     Public PageCount As Integer  'keeps track of the total number of sections
@@ -22,7 +22,7 @@ Friend Class PDFDoc
     ''' text is added. A missing or unknown PaperSize raises an error even when PaperWidth and
     ''' PaperLength are both given, because LoadPaperSize runs before the overrides are read.
     ''' </summary>
-    Public Sub LoadPDFDefinition(ByRef PDFDef As CfgNET)
+    Public Sub LoadPDFDefinition(ByRef Config As CfgNET)
         Dim arMargins() As String
         Dim Orientation As String
         Dim PaperWidth As Double
@@ -30,15 +30,15 @@ Friend Class PDFDoc
 
         ' Kept so that FillHeaderFooter can read the Header and Footer settings without the
         ' configuration being passed again.
-        m_PDFDef = PDFDef
+        m_Config = Config
         'Paper definition
-        LoadPaperSize(m_PDFDef.GetAttributeString("PaperSize"), PaperWidth, PaperLength)
+        LoadPaperSize(m_Config.GetAttributeString("PaperSize"), PaperWidth, PaperLength)
         ' The values from LoadPaperSize, already in points, are only defaults here, so an explicit
         ' PaperWidth or PaperLength replaces the named size.
-        PaperWidth = m_PDFDef.GetAttributeDouble("PaperWidth", PaperWidth)
-        PaperLength = m_PDFDef.GetAttributeDouble("PaperLength", PaperLength)
+        PaperWidth = m_Config.GetAttributeDouble("PaperWidth", PaperWidth)
+        PaperLength = m_Config.GetAttributeDouble("PaperLength", PaperLength)
 
-        Orientation = m_PDFDef.GetAttributeString("Orientation")
+        Orientation = m_Config.GetAttributeString("Orientation")
         If Orientation = "" Then
             Orientation = "Portrait"
         End If
@@ -54,40 +54,40 @@ Friend Class PDFDoc
             Err.Raise(50301, "RenreVan.DLL, PDFDoc LoadPDFDefinition", "The orientation attribute of the doc element is invalid")
         End If
 
-        Def.SizeToContent = m_PDFDef.GetAttributeBoolean("SizeToContent")                     'indicates if the page width should 'stretch' to match content requirement
-        Def.Compress = m_PDFDef.GetAttributeBoolean("Compress")                               'indicates if the data should be compressed with zlib
+        Def.SizeToContent = m_Config.GetAttributeBoolean("SizeToContent")                     'indicates if the page width should 'stretch' to match content requirement
+        Def.Compress = m_Config.GetAttributeBoolean("Compress")                               'indicates if the data should be compressed with zlib
 
         'Standard margins
-        arMargins = Split(m_PDFDef.GetAttributeString("Margins"), ",")
+        arMargins = Split(m_Config.GetAttributeString("Margins"), ",")
         Def.TopMargin = LoadMargin(arMargins, 0)
         Def.BottomMargin = LoadMargin(arMargins, 1)
         Def.LeftMargin = LoadMargin(arMargins, 2)
         Def.RightMargin = LoadMargin(arMargins, 3)
 
-        Def.TitleIsBold = m_PDFDef.GetAttributeBoolean("Bold", True, "Title")         'indicates if the title should use a bold font
-        Def.TitleFontSize = m_PDFDef.GetAttributeDouble("FontSize", 18, "Title")     'title font size
-        Def.TitleBottomMargin = m_PDFDef.GetAttributeDouble("BottomMargin", 10, "Title")
+        Def.TitleIsBold = m_Config.GetAttributeBoolean("Bold", True, "Title")         'indicates if the title should use a bold font
+        Def.TitleFontSize = m_Config.GetAttributeDouble("FontSize", 18, "Title")     'title font size
+        Def.TitleBottomMargin = m_Config.GetAttributeDouble("BottomMargin", 10, "Title")
 
-        Def.CommentsIsBold = m_PDFDef.GetAttributeBoolean("Bold", , "Comments")    'indicates if the comment should use a bold font
-        Def.CommentsFontSize = m_PDFDef.GetAttributeDouble("Fontsize", 12, "Comments") 'comment font size
-        Def.CommentsBottomMargin = m_PDFDef.GetAttributeDouble("BottomMargin", 10, "Comments") 'comment bottom margin
+        Def.CommentsIsBold = m_Config.GetAttributeBoolean("Bold", , "Comments")    'indicates if the comment should use a bold font
+        Def.CommentsFontSize = m_Config.GetAttributeDouble("Fontsize", 12, "Comments") 'comment font size
+        Def.CommentsBottomMargin = m_Config.GetAttributeDouble("BottomMargin", 10, "Comments") 'comment bottom margin
 
-        Def.GridIsBold = m_PDFDef.GetAttributeBoolean("Bold", , "Grid")            'indicates if the grid data should be printed with a bold font
-        Def.GridIsHeaderBold = m_PDFDef.GetAttributeBoolean("HeaderBold", True, "Grid") 'indicates if the grid header should be printed with a bold font
-        Def.GridFontSize = m_PDFDef.GetAttributeDouble("FontSize", 8, "Grid")              'font size of the grid data
-        Def.GridBottomMargin = m_PDFDef.GetAttributeDouble("BottomMargin", 0, "Grid")    'bottom margin for a grid
-        Def.GridRepeatHeader = m_PDFDef.GetAttributeBoolean("RepeatHeader", True, "Grid")       'repeat the column names if a line is wrapped on a page
+        Def.GridIsBold = m_Config.GetAttributeBoolean("Bold", , "Grid")            'indicates if the grid data should be printed with a bold font
+        Def.GridIsHeaderBold = m_Config.GetAttributeBoolean("HeaderBold", True, "Grid") 'indicates if the grid header should be printed with a bold font
+        Def.GridFontSize = m_Config.GetAttributeDouble("FontSize", 8, "Grid")              'font size of the grid data
+        Def.GridBottomMargin = m_Config.GetAttributeDouble("BottomMargin", 0, "Grid")    'bottom margin for a grid
+        Def.GridRepeatHeader = m_Config.GetAttributeBoolean("RepeatHeader", True, "Grid")       'repeat the column names if a line is wrapped on a page
 
         'footnote definition
-        Def.FootnoteIsBold = m_PDFDef.GetAttributeBoolean("Bold", , "Footnote")    'indicates if the footnote should use a bold font
-        Def.FootnoteFontSize = m_PDFDef.GetAttributeDouble("FontSize", 6, "Footnote") 'footnote font size
-        Def.FootnoteBottomMargin = m_PDFDef.GetAttributeDouble("BottomMargin", 0, "Footnote") 'footnote bottom margin
+        Def.FootnoteIsBold = m_Config.GetAttributeBoolean("Bold", , "Footnote")    'indicates if the footnote should use a bold font
+        Def.FootnoteFontSize = m_Config.GetAttributeDouble("FontSize", 6, "Footnote") 'footnote font size
+        Def.FootnoteBottomMargin = m_Config.GetAttributeDouble("BottomMargin", 0, "Footnote") 'footnote bottom margin
 
         'header and footer definition
-        Def.HeaderIsBold = m_PDFDef.GetAttributeBoolean("Bold", , "Header")            'indicates if the header and footer should be print as bold
-        Def.HeaderFontSize = m_PDFDef.GetAttributeDouble("FontSize", 8, "Header")         'font size for the header
-        Def.FooterIsBold = m_PDFDef.GetAttributeBoolean("Bold", , "Footer")
-        Def.FooterFontSize = m_PDFDef.GetAttributeDouble("FontSize", 8, "Footer")         'font size for the footer
+        Def.HeaderIsBold = m_Config.GetAttributeBoolean("Bold", , "Header")            'indicates if the header and footer should be print as bold
+        Def.HeaderFontSize = m_Config.GetAttributeDouble("FontSize", 8, "Header")         'font size for the header
+        Def.FooterIsBold = m_Config.GetAttributeBoolean("Bold", , "Footer")
+        Def.FooterFontSize = m_Config.GetAttributeDouble("FontSize", 8, "Footer")         'font size for the footer
 
         ' Each of the six slots gets a display kind and its data, and both stay empty when no
         ' setting names that slot.
@@ -117,19 +117,19 @@ Friend Class PDFDoc
         Data = ""
 
         strPosition = Location
-        If m_PDFDef.GetAttributeString("DatetimeDisplay", , strPosition) = Slot Then
+        If m_Config.GetAttributeString("DatetimeDisplay", , strPosition) = Slot Then
             Display = "datetime"
             ' The format string is later passed to Date.ToString in PrintHeaderFooter, so it must
             ' be a .NET date format.
-            Data = m_PDFDef.GetAttributeString("DatetimeFormat", "MM/dd/yyyy hh:mm", strPosition)
-        ElseIf m_PDFDef.GetAttributeString("TextDisplay", , strPosition) = Slot Then
+            Data = m_Config.GetAttributeString("DatetimeFormat", "MM/dd/yyyy hh:mm", strPosition)
+        ElseIf m_Config.GetAttributeString("TextDisplay", , strPosition) = Slot Then
             Display = "customtext"
-            Data = m_PDFDef.GetAttributeString("TextContent", , strPosition)
-        ElseIf m_PDFDef.GetAttributeString("PageNumbersDisplay", , strPosition) = Slot Then
+            Data = m_Config.GetAttributeString("TextContent", , strPosition)
+        ElseIf m_Config.GetAttributeString("PageNumbersDisplay", , strPosition) = Slot Then
             Display = "pagenumbers"
             ' %PAGE% and %TOTAL% are the placeholders that PrintHeaderFooter replaces, so the
             ' default renders as " - Page 2 out of 5 - " on page 2 of 5.
-            Data = m_PDFDef.GetAttributeString("PageNumbersFormat", " - Page %PAGE% out of %TOTAL% - ", strPosition)
+            Data = m_Config.GetAttributeString("PageNumbersFormat", " - Page %PAGE% out of %TOTAL% - ", strPosition)
         End If
     End Sub
     ''' <summary>
@@ -248,7 +248,7 @@ Friend Class PDFDoc
         Dim iPageSection As Integer
         Dim iLength As Integer
         Dim vObject As Object
-        Dim PDFPage As PDFObject
+        Dim PDFObj As PDFObject
         Dim strKids As String
         Dim strXREF As String
 
@@ -260,12 +260,12 @@ Friend Class PDFDoc
         End If
 
         For Each vObject In m_PDFObjects
-            PDFPage = CType(vObject, PDFObject)
-            If PDFPage.PDFStreamObj IsNot Nothing Then
+            PDFObj = CType(vObject, PDFObject)
+            If PDFObj.PDFStreamObj IsNot Nothing Then
                 ' Only content objects carry a stream, so this counter numbers pages 1, 2, 3 in
                 ' collection order, which is the order they were created.
                 iPageSection += 1
-                With PDFPage
+                With PDFObj
                     Me.PrintHeaderFooter(.PDFStreamObj, (Def.HeaderLeftData), (Def.HeaderLeftDisplay), "header", "left", iPageSection)
                     Me.PrintHeaderFooter(.PDFStreamObj, (Def.HeaderCenterData), (Def.HeaderCenterDisplay), "header", "center", iPageSection)
                     Me.PrintHeaderFooter(.PDFStreamObj, (Def.HeaderRightData), (Def.HeaderRightDisplay), "header", "right", iPageSection)
@@ -277,11 +277,11 @@ Friend Class PDFDoc
         Next
 
         For Each vObject In m_PDFObjects
-            PDFPage = CType(vObject, PDFObject)
-            If PDFPage.PDFStreamObj IsNot Nothing Then
-                PDFPage.PDFStreamObj.FinalizeStream()
+            PDFObj = CType(vObject, PDFObject)
+            If PDFObj.PDFStreamObj IsNot Nothing Then
+                PDFObj.PDFStreamObj.FinalizeStream()
                 'add stream header
-                With PDFPage
+                With PDFObj
                     .AddToContent("<<")
                     If Def.Compress Then
                         .AddToContent("/Length " & (.PDFStreamObj.CompressedLength + 2))
@@ -292,12 +292,12 @@ Friend Class PDFDoc
                     .AddToContent(">>")
                 End With
                 ' The page object made next has to reference this content object, so its ID is
-                ' saved before PDFPage is reused.
-                iContent = PDFPage.ID
+                ' saved before PDFObj is reused.
+                iContent = PDFObj.ID
 
                 'add the corresponding page
-                PDFPage = NewPDFObject(PDFObject.pdfObjectType.pdfPage)
-                With PDFPage
+                PDFObj = NewPDFObject(PDFObject.pdfObjectType.pdfPage)
+                With PDFObj
                     .AddToContent("<<")
                     .AddToContent("/Type /Page")
                     .AddToContent("/Parent " & GetID(PDFObject.pdfObjectType.pdfPages) & " 0 R")
@@ -305,7 +305,7 @@ Friend Class PDFDoc
                     .AddToContent("/Contents " & iContent & " 0 R")
                     .AddToContent(">>")
                 End With
-                m_PDFObjects.Add(PDFPage)
+                m_PDFObjects.Add(PDFObj)
             End If
         Next
 
@@ -324,8 +324,8 @@ Friend Class PDFDoc
 
         ' The Pages object was created empty during initialization and gets its dictionary only
         ' now, once every page ID is known.
-        PDFPage = GetPDFObject(PDFObject.pdfObjectType.pdfPages)
-        With PDFPage
+        PDFObj = GetPDFObject(PDFObject.pdfObjectType.pdfPages)
+        With PDFObj
             .AddToContent("<<")
             .AddToContent("/Type /Pages")
             .AddToContent("/Kids [" & strKids & "]")
@@ -338,14 +338,14 @@ Friend Class PDFDoc
         End With
 
 
-        PDFPage = NewPDFObject(PDFObject.pdfObjectType.pdfCatalog)
-        With PDFPage
+        PDFObj = NewPDFObject(PDFObject.pdfObjectType.pdfCatalog)
+        With PDFObj
             .AddToContent("<<")
             .AddToContent("/Type /Catalog")
             .AddToContent("/Pages " & GetID(PDFObject.pdfObjectType.pdfPages) & " 0 R")
             .AddToContent(">>")
         End With
-        m_PDFObjects.Add(PDFPage)
+        m_PDFObjects.Add(PDFObj)
 
         'at this point all ID should have been assigned
 
@@ -353,12 +353,12 @@ Friend Class PDFDoc
         AddLine("%‰ÃˆÃ")
 
         strXREF = ""
-        strXREF = strXREF & "xref" & ChrW(13) & ChrW(10)
+        strXREF = strXREF & "xref" & LINEBREAK
         ' The table has one entry more than the object count because of the free entry 0. A
         ' one-page document has nine objects: six from initialization, then the content, page and
         ' catalog. That gives "0 10" here and /Size 10 in the trailer.
         strXREF = strXREF & "0 " & (m_PDFObjects.Count + 1) & LINEBREAK
-        strXREF = strXREF & "0000000000 65535 f" & ChrW(13) & ChrW(10) 'first position
+        strXREF = strXREF & "0000000000 65535 f" & LINEBREAK 'first position
 
         ' Each entry records the output length just before its object is appended, and objects are
         ' written in collection order. This matches the IDs only because each ID was set to the
@@ -366,9 +366,9 @@ Friend Class PDFDoc
         For Each vObject In m_PDFObjects
             iLength = m_Content.Length
             ' The offset is padded with zeros to ten digits, so 1234 is written as "0000001234".
-            strXREF = strXREF & New String("0"c, 10 - Len(CStr(iLength))) & iLength & " 00000 n" & ChrW(13) & ChrW(10)
-            PDFPage = CType(vObject, PDFObject)
-            AddLine(PDFPage.Content)
+            strXREF = strXREF & New String("0"c, 10 - Len(CStr(iLength))) & iLength & " 00000 n" & LINEBREAK
+            PDFObj = CType(vObject, PDFObject)
+            AddLine(PDFObj.Content)
         Next
 
 
