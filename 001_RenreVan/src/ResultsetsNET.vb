@@ -164,14 +164,14 @@ Public Class ResultsetsNET
                 Try
                     ' LoadWithPartialName returns Nothing rather than throwing when the assembly
                     ' cannot be found, hence the explicit check.
-                    Dim VnDAAsm As System.Reflection.Assembly = System.Reflection.Assembly.LoadWithPartialName("System.Data.OracleClient")
-                    If VnDAAsm Is Nothing Then Throw New Exception("Cannot create System.Data.OracleClient")
-                    m_Conn = CType(VnDAAsm.CreateInstance("System.Data.OracleClient.OracleConnection"), Data.Common.DbConnection)
+                    Dim oracleAsm As System.Reflection.Assembly = System.Reflection.Assembly.LoadWithPartialName("System.Data.OracleClient")
+                    If oracleAsm Is Nothing Then Throw New Exception("Cannot create System.Data.OracleClient")
+                    m_Conn = CType(oracleAsm.CreateInstance("System.Data.OracleClient.OracleConnection"), Data.Common.DbConnection)
                     If m_Conn Is Nothing Then Throw New Exception("Cannot create System.Data.OracleClient.OracleConnection")
-                    m_Cmd = CType(VnDAAsm.CreateInstance("System.Data.OracleClient.OracleCommand"), Data.Common.DbCommand)
+                    m_Cmd = CType(oracleAsm.CreateInstance("System.Data.OracleClient.OracleCommand"), Data.Common.DbCommand)
                     If m_Cmd Is Nothing Then Throw New Exception("Cannot create System.Data.OracleClient.OracleCommand")
-                    m_MetaCmd = CType(VnDAAsm.CreateInstance("System.Data.OracleClient.OracleCommand"), Data.Common.DbCommand)
-                    m_AdHocCmd = CType(VnDAAsm.CreateInstance("System.Data.OracleClient.OracleCommand"), Data.Common.DbCommand)
+                    m_MetaCmd = CType(oracleAsm.CreateInstance("System.Data.OracleClient.OracleCommand"), Data.Common.DbCommand)
+                    m_AdHocCmd = CType(oracleAsm.CreateInstance("System.Data.OracleClient.OracleCommand"), Data.Common.DbCommand)
                 Catch ex As Exception
                     ' Any failure inside the block is rethrown with a provider-specific prefix, so
                     ' the caller gets one plain Exception whichever step failed.
@@ -179,14 +179,14 @@ Public Class ResultsetsNET
                 End Try
             Case "Connector/Net 5.0"
                 Try
-                    Dim VnDAAsm As System.Reflection.Assembly = System.Reflection.Assembly.LoadWithPartialName("MySql.Data")
-                    If VnDAAsm Is Nothing Then Throw New Exception("Cannot create MySql.Data")
-                    m_Conn = CType(VnDAAsm.CreateInstance("MySql.Data.MySqlClient.MySqlConnection"), Data.Common.DbConnection)
+                    Dim mySqlAsm As System.Reflection.Assembly = System.Reflection.Assembly.LoadWithPartialName("MySql.Data")
+                    If mySqlAsm Is Nothing Then Throw New Exception("Cannot create MySql.Data")
+                    m_Conn = CType(mySqlAsm.CreateInstance("MySql.Data.MySqlClient.MySqlConnection"), Data.Common.DbConnection)
                     If m_Conn Is Nothing Then Throw New Exception("Cannot create MySql.Data.MySqlClient.MySqlConnection")
-                    m_Cmd = CType(VnDAAsm.CreateInstance("MySql.Data.MySqlClient.MySqlCommand"), Data.Common.DbCommand)
+                    m_Cmd = CType(mySqlAsm.CreateInstance("MySql.Data.MySqlClient.MySqlCommand"), Data.Common.DbCommand)
                     If m_Cmd Is Nothing Then Throw New Exception("Cannot create MySql.Data.MySqlClient.MySqlCommand")
-                    m_MetaCmd = CType(VnDAAsm.CreateInstance("MySql.Data.MySqlClient.MySqlCommand"), Data.Common.DbCommand)
-                    m_AdHocCmd = CType(VnDAAsm.CreateInstance("MySql.Data.MySqlClient.MySqlCommand"), Data.Common.DbCommand)
+                    m_MetaCmd = CType(mySqlAsm.CreateInstance("MySql.Data.MySqlClient.MySqlCommand"), Data.Common.DbCommand)
+                    m_AdHocCmd = CType(mySqlAsm.CreateInstance("MySql.Data.MySqlClient.MySqlCommand"), Data.Common.DbCommand)
                 Catch ex As Exception
                     Throw New Exception("Unable to initialize one of the MySql Data classes:" & ex.Message)
                 End Try
@@ -707,16 +707,16 @@ Public Class ResultsetsNET
     ''' </summary>
     Public Sub ExecuteSQL()
         'Executes whatever is in m_SQL
-        Dim sSQL() As String
+        Dim arBatches() As String
         Dim NewData As ResultsetNET
         Dim NewSchema As DataTable
         Dim NewCol As DataColumn
         Dim NewRow As DataRow
-        Dim RowIdx As Integer 'Used for duplicate columns
+        Dim Suffix As Integer 'Used for duplicate columns
         Dim Prop As DataColumn
         Dim NewProp As DataRow
         Dim fldValues() As Object
-        Dim sSQL2 As String
+        Dim sBatch As String
 
 
         ' Set when any batch fails; it takes precedence over cancellation in the final status.
@@ -729,25 +729,25 @@ Public Class ResultsetsNET
         m_TotalRows = 0
 
         If m_BatchSeparator = "" Then
-            ReDim sSQL(0)
-            sSQL(0) = m_SQL
+            ReDim arBatches(0)
+            arBatches(0) = m_SQL
         Else
             ' A line holding only the separator text, in any case and with optional blanks around
             ' it, splits the SQL; the same text inside a longer line does not. Multiline makes ^
             ' and $ match at each line break.
             Dim rgxSeparator As New Regex("^\s*" & m_BatchSeparator & "\s*$", RegexOptions.IgnoreCase Or RegexOptions.Multiline)
-            sSQL = rgxSeparator.Split(m_SQL)
+            arBatches = rgxSeparator.Split(m_SQL)
         End If
 
         'Loop through the SQL batches
-        For Each sSQL2 In sSQL
+        For Each sBatch In arBatches
             ' Blank batches, such as the text after a trailing separator, are skipped without a
             ' message.
-            If sSQL2.Trim = "" Then Continue For
+            If sBatch.Trim = "" Then Continue For
 
             Try
 
-                m_Cmd.CommandText = sSQL2.Trim
+                m_Cmd.CommandText = sBatch.Trim
                 ' The connection takes one open reader at a time, so the last batch's reader is closed first.
                 If Not m_Reader Is Nothing AndAlso Not m_Reader.IsClosed Then m_Reader.Close()
                 ' Stored in the field so EndThread can close the reader if the worker ends early.
@@ -773,9 +773,9 @@ Public Class ResultsetsNET
                                 If Not NewData.Columns.Contains(NewProp.Item("ColumnName")) Then
                                     NewCol.ColumnName = NewProp.Item("ColumnName")
                                 Else
-                                    For RowIdx = 1 To 1000000
-                                        If Not NewData.Columns.Contains(NewProp.Item("ColumnName") & RowIdx) Then
-                                            NewCol.ColumnName = NewProp.Item("ColumnName") & RowIdx
+                                    For Suffix = 1 To 1000000
+                                        If Not NewData.Columns.Contains(NewProp.Item("ColumnName") & Suffix) Then
+                                            NewCol.ColumnName = NewProp.Item("ColumnName") & Suffix
                                             Exit For
                                         End If
 
