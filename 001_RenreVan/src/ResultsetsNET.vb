@@ -1065,7 +1065,7 @@ Public Class ResultsetsNET
     Private Sub GenerateOutput()
 
         'Generates grid of selected type. Used to view results before the data is saved.
-        Dim i As ResultsetNET
+        Dim Rs As ResultsetNET
         Dim RsMetaView As DataView
         Dim HTMLGen As HTMLGen
         Try
@@ -1079,23 +1079,23 @@ Public Class ResultsetsNET
             PreOutput()
 
             'Add Comments, Footnote
-            For Each i In Me.Tables
+            For Each Rs In Me.Tables
                 If Not m_ResultsetMeta Is Nothing Then
                     ' The second table, for example, looks for rows with QueryNum = 2; when
                     ' several match, only the first is used.
-                    RsMetaView = New DataView(m_ResultsetMeta, "QueryNum = " & (Me.Tables.IndexOf(i) + 1).ToString, "", DataViewRowState.CurrentRows)
+                    RsMetaView = New DataView(m_ResultsetMeta, "QueryNum = " & (Me.Tables.IndexOf(Rs) + 1).ToString, "", DataViewRowState.CurrentRows)
                     If RsMetaView.Count > 0 Then
                         ' Nulls in the metadata become empty strings, which the renderers treat as
                         ' absent.
-                        i.Title = UtilsNET.IsNll(RsMetaView.Item(0)("Title"), "")
-                        i.Comments = UtilsNET.IsNll(RsMetaView.Item(0)("Comments"), "")
-                        i.Footnote = UtilsNET.IsNll(RsMetaView.Item(0)("Footnote"), "")
+                        Rs.Title = UtilsNET.IsNll(RsMetaView.Item(0)("Title"), "")
+                        Rs.Comments = UtilsNET.IsNll(RsMetaView.Item(0)("Comments"), "")
+                        Rs.Footnote = UtilsNET.IsNll(RsMetaView.Item(0)("Footnote"), "")
                     End If
                 End If
 
                 ' Cleared for each table so a second run does not append to the previous
                 ' rendering.
-                i.Output = ""
+                Rs.Output = ""
                 ' An unrecognized grid type renders nothing, and PostOutput then joins empty
                 ' per-table output.
                 Select Case m_GridType
@@ -1108,24 +1108,24 @@ Public Class ResultsetsNET
                         HTMLGen.EncodeHTML = m_CurrentCfg.GetAttributeBoolean("EncodeHTML", False, "", False)
                         HTMLGen.IncludeStylesheet = m_CurrentCfg.GetAttributeBoolean("IncludeStylesheet", False, "", False)
                         HTMLGen.WorkingFolder = WorkingFolder
-                        HTMLGen.ProduceHTMLGrid(i)
+                        HTMLGen.ProduceHTMLGrid(Rs)
                     Case "PDF"
                         m_CurrentCfg = m_ConfigManager.Pdf
-                        ProducePDFGrid(i)
+                        ProducePDFGrid(Rs)
                     Case "Text"
                         m_CurrentCfg = m_ConfigManager.Txt
                         ' Text and CSV share one renderer: True selects fixed-width columns, and
                         ' the default gives delimited output.
-                        ProduceTextGrid(i, True)
+                        ProduceTextGrid(Rs, True)
                     Case "CSV"
                         m_CurrentCfg = m_ConfigManager.Csv
-                        ProduceTextGrid(i)
+                        ProduceTextGrid(Rs)
                     Case "Word"
                         m_CurrentCfg = m_ConfigManager.Doc
-                        ProduceRtfGrid(i)
+                        ProduceRtfGrid(Rs)
                     Case "Excel"
                         m_CurrentCfg = m_ConfigManager.Xls
-                        ProduceExcelGrid(i)
+                        ProduceExcelGrid(Rs)
                 End Select
 
             Next
@@ -1174,9 +1174,9 @@ Public Class ResultsetsNET
     Private Sub PostOutput()
 
         Dim sCont As String
-        Dim ex As GemBox.Spreadsheet.ExcelFile
+        Dim xlsFile As GemBox.Spreadsheet.ExcelFile
         Dim ms As MemoryStream
-        Dim rdr As ResultsetNET
+        Dim Rs As ResultsetNET
 
         If m_GridType = "PDF" Then
             m_Output.FinalizeDocument()
@@ -1185,23 +1185,23 @@ Public Class ResultsetsNET
             m_Output.FinalizeDocument()
             m_OutputString = m_Output.GetDocument
         ElseIf m_GridType = "Excel" Then
-            ex = CType(m_Output, GemBox.Spreadsheet.ExcelFile)
+            xlsFile = CType(m_Output, GemBox.Spreadsheet.ExcelFile)
             ms = New MemoryStream
             ' A workbook with no sheets, as when every result was empty, is not saved, so Output
             ' ends up as an empty byte array.
-            If ex.Worksheets.Count > 0 Then
-                ex.SaveXls(ms)
+            If xlsFile.Worksheets.Count > 0 Then
+                xlsFile.SaveXls(ms)
             End If
             ms.Seek(0, SeekOrigin.Begin)
             ' From here on Output holds bytes rather than the ExcelFile.
             m_Output = ms.ToArray
             ms.Close()
-            ex = Nothing
+            xlsFile = Nothing
         Else
             'Loop throught tables and capture whatever is in output
-            For Each rdr In Me.Tables
+            For Each Rs In Me.Tables
                 ' Tables are joined in index order.
-                UtilsNET.AppendText(m_OutputString, rdr.Output, m_GridType, "")
+                UtilsNET.AppendText(m_OutputString, Rs.Output, m_GridType, "")
             Next
 
             'Add stylesheet if in HTML
@@ -1234,21 +1234,21 @@ Public Class ResultsetsNET
         Dim sAddThis As String = ""
         Dim sDefSep As String
         Dim sDefQualifier As String
-        Dim sSepLen As Int16
+        Dim iSepLen As Int16
         Dim sSeparator As String = ""
         Dim sValue As String
-        Dim sLine As DataRow
-        Dim sThisCol As DataColumn
+        Dim ThisRow As DataRow
+        Dim ThisCol As DataColumn
         Dim bQualifyAll As Boolean
 
         If FixedLength Then
-            ' Fixed mode uses no delimiter, so sSepLen is 0 and the trailing-delimiter trim below
+            ' Fixed mode uses no delimiter, so iSepLen is 0 and the trailing-delimiter trim below
             ' leaves lines unchanged.
             sDefSep = ""
         Else
             sDefSep = m_ConfigManager.Csv.GetAttributeString("DefaultSep", ",", "", False)
         End If
-        sSepLen = Len(sDefSep)
+        iSepLen = Len(sDefSep)
         ' Both modes read the qualifier and QualifyAll from the CSV settings, although only
         ' delimited mode uses them.
         sDefQualifier = m_ConfigManager.Csv.GetAttributeString("DefaultQualifier", """", "", False)
@@ -1301,8 +1301,8 @@ Public Class ResultsetsNET
 
         ' Removes the delimiter left after the last column; with an empty delimiter it changes
         ' nothing.
-        If Microsoft.VisualBasic.Right(sAddThis, sSepLen) = sDefSep Then
-            sAddThis = Microsoft.VisualBasic.Left(sAddThis, Len(sAddThis) - sSepLen)
+        If Microsoft.VisualBasic.Right(sAddThis, iSepLen) = sDefSep Then
+            sAddThis = Microsoft.VisualBasic.Left(sAddThis, Len(sAddThis) - iSepLen)
         End If
 
         AddLine(Data.Output, sAddThis)
@@ -1317,20 +1317,20 @@ Public Class ResultsetsNET
             ' row by row.
             ReDim strRow(Data.Rows.Count - 1)
 
-            For Each sLine In Data.Rows
+            For Each ThisRow In Data.Rows
                 sAddThis = ""
 
-                For Each sThisCol In Data.Columns
+                For Each ThisCol In Data.Columns
 
                     'Replace nulls and strip extra spaces
-                    If IsArray(sLine.Item(sThisCol.ColumnName)) Then
+                    If IsArray(ThisRow.Item(ThisCol.ColumnName)) Then
                         ' Binary values are written as hex text, which is also what PrepareMaxLen
                         ' measured for them.
-                        sValue = UtilsNET.ToHex(CType(sLine.Item(sThisCol.ColumnName), Byte()))
+                        sValue = UtilsNET.ToHex(CType(ThisRow.Item(ThisCol.ColumnName), Byte()))
                     Else
                         ' Values are trimmed here, but PrepareMaxLen measured the untrimmed text,
                         ' so padding may be wider than the visible value.
-                        sValue = Trim(UtilsNET.IsNll(sLine.Item(sThisCol.ColumnName), ""))
+                        sValue = Trim(UtilsNET.IsNll(ThisRow.Item(ThisCol.ColumnName), ""))
                     End If
 
                     If Not FixedLength Then
@@ -1340,29 +1340,29 @@ Public Class ResultsetsNET
                         'If a column value is longer than the max length for that column then trail that values to the max length
                         'Note: In case of ties the trailing spaces are the same. To tell them appart, the MITARIXGrid utilizes a
                         'separator line btw the header and the data
-                        If LenRow.Item(sThisCol.ColumnName) >= Len(sThisCol.ColumnName) Then
+                        If LenRow.Item(ThisCol.ColumnName) >= Len(ThisCol.ColumnName) Then
                             ' If the widest value is 7, the value 42 is followed by 5 spaces and
                             ' one more; the test compares against the name length, as the header
                             ' loop does.
-                            sAddThis = sAddThis & sValue & Space(LenRow.Item(sThisCol.ColumnName) - Len(sValue)) & Space(1)
+                            sAddThis = sAddThis & sValue & Space(LenRow.Item(ThisCol.ColumnName) - Len(sValue)) & Space(1)
                         Else
                             'If the value is shorter then there is no need to add trailing spaces since there is no chance of confusion
                             'between columns. To be user friendly the trailint spaces are kept to a minimum
-                            sAddThis = sAddThis & sValue & Space(Len(sThisCol.ColumnName) - Len(sValue)) & Space(1)
+                            sAddThis = sAddThis & sValue & Space(Len(ThisCol.ColumnName) - Len(sValue)) & Space(1)
                         End If
                     End If
                     Application.DoEvents() 'Force refresh on UI
-                Next sThisCol
+                Next ThisCol
 
-                If Microsoft.VisualBasic.Right(sAddThis, sSepLen) = sDefSep Then
-                    sAddThis = Microsoft.VisualBasic.Left(sAddThis, Len(sAddThis) - sSepLen)
+                If Microsoft.VisualBasic.Right(sAddThis, iSepLen) = sDefSep Then
+                    sAddThis = Microsoft.VisualBasic.Left(sAddThis, Len(sAddThis) - iSepLen)
                 End If
 
                 ' rowIdx starts at 0 and advances with each row, filling strRow in row order.
                 strRow(rowIdx) = sAddThis
                 rowIdx += 1
                 Application.DoEvents() 'Force refresh on UI
-            Next sLine
+            Next ThisRow
 
             ' The header line makes Output non-empty for any table that has columns, so the rows
             ' are usually appended after a line break.
@@ -1444,32 +1444,32 @@ Public Class ResultsetsNET
         Output.AddText(sSeparator)
         Output.HeaderLine2 = sSeparator
 
-        Dim sRow As DataRow
-        Dim sCol As DataColumn
-        For Each sRow In Data.Rows
+        Dim ThisRow As DataRow
+        Dim ThisCol As DataColumn
+        For Each ThisRow In Data.Rows
             sAddThis = ""
-            For Each sCol In Data.Columns
-                If IsArray(sRow.Item(sCol)) Then
+            For Each ThisCol In Data.Columns
+                If IsArray(ThisRow.Item(ThisCol)) Then
                     ' A column name of at least 21 characters pads the placeholder up to the
                     ' name's length; a shorter name leaves it unpadded.
-                    If Len(sCol.ColumnName) >= Len(NODISPLAY) Then
-                        sAddThis = sAddThis & NODISPLAY & Space(Len(sCol.ColumnName) - Len(NODISPLAY)) & Space(1)
+                    If Len(ThisCol.ColumnName) >= Len(NODISPLAY) Then
+                        sAddThis = sAddThis & NODISPLAY & Space(Len(ThisCol.ColumnName) - Len(NODISPLAY)) & Space(1)
                     Else
                         sAddThis = sAddThis & NODISPLAY & Space(1)
                     End If
                 Else
                     'Replace nulls and strip extra spaces
-                    sValue = Trim(UtilsNET.IsNll(sRow.Item(sCol), ""))
+                    sValue = Trim(UtilsNET.IsNll(ThisRow.Item(ThisCol), ""))
 
                     'If a column value is longer than the max length for that column then trail that values to the max length
                     'Note: In case of ties the trailing spaces are the same. To tell them appart, the MITARIXGrid utilizes a
                     'separator line btw the header and the data
-                    If LenRow.Item(sCol.ColumnName) >= Len(sCol.ColumnName) Then
-                        sAddThis = sAddThis & sValue & Space(LenRow.Item(sCol.ColumnName) - Len(sValue)) & Space(1)
+                    If LenRow.Item(ThisCol.ColumnName) >= Len(ThisCol.ColumnName) Then
+                        sAddThis = sAddThis & sValue & Space(LenRow.Item(ThisCol.ColumnName) - Len(sValue)) & Space(1)
                     Else
                         'If the value is shorter then there is no need to add trailing spaces since there is no chance of confusion
                         'between columns. To be user friendly the trailint spaces are kept to a minimum
-                        sAddThis = sAddThis & sValue & Space(Len(sCol.ColumnName) - Len(sValue)) & Space(1)
+                        sAddThis = sAddThis & sValue & Space(Len(ThisCol.ColumnName) - Len(sValue)) & Space(1)
                     End If
                 End If
                 Application.DoEvents()
@@ -1779,7 +1779,7 @@ Public Class ResultsetsNET
         LenDt.TableName = sTempDT
         Dim thisCount As Int32
         Dim LenRow As DataRow = Nothing
-        Dim iExcelFoundNewCol As DataColumn
+        Dim thsCol As DataColumn
 
         'Create columns for the table holding the column length
         Dim thsColumn As DataColumn
@@ -1803,18 +1803,18 @@ Public Class ResultsetsNET
         'Add a row and compare every value to currently held max length
         Dim thsRow As DataRow
         For Each thsRow In Data.Rows
-            For Each iExcelFoundNewCol In Data.Columns
-                If IsArray(thsRow.Item(iExcelFoundNewCol)) Then
-                    thisCount = Len(UtilsNET.ToHex(thsRow.Item(iExcelFoundNewCol)))
-                    LenRow.Item(iExcelFoundNewCol.ColumnName & "___IsArray") = 1
+            For Each thsCol In Data.Columns
+                If IsArray(thsRow.Item(thsCol)) Then
+                    thisCount = Len(UtilsNET.ToHex(thsRow.Item(thsCol)))
+                    LenRow.Item(thsCol.ColumnName & "___IsArray") = 1
                 Else
-                    thisCount = Len(UtilsNET.IsNll(thsRow.Item(iExcelFoundNewCol), ""))
+                    thisCount = Len(UtilsNET.IsNll(thsRow.Item(thsCol), ""))
                     ' A null keeps the flag that binary values in other rows set.
-                    If Not IsDBNull(thsRow.Item(iExcelFoundNewCol)) Then LenRow.Item(iExcelFoundNewCol.ColumnName & "___IsArray") = 0
+                    If Not IsDBNull(thsRow.Item(thsCol)) Then LenRow.Item(thsCol.ColumnName & "___IsArray") = 0
                 End If
 
                 ' Keeps the running maximum: values of length 3, 7 and 5 leave 7.
-                If thisCount > LenRow.Item(iExcelFoundNewCol.ColumnName) Then LenRow.Item(iExcelFoundNewCol.ColumnName) = thisCount
+                If thisCount > LenRow.Item(thsCol.ColumnName) Then LenRow.Item(thsCol.ColumnName) = thisCount
                 Application.DoEvents() 'Force refresh on UI
             Next
         Next
