@@ -1521,52 +1521,51 @@ Public Class ResultsetsNET
     ''' ranges can be styled after they are written.
     ''' </summary>
     Public Sub ProduceExcelGrid(ByVal Data As ResultsetNET)
-        Dim SpacingBtwnCols As Single = 1 'Number of characters between 2 non-enventual cells
+        Dim ColumnRatio As Single = 1 'Sheet column width units per pixel
         Dim thisDefaults As ExcelDefaults
         Dim EmbedImages As Boolean
         Dim oSheet As GemBox.Spreadsheet.ExcelWorksheet
         Dim oFile As GemBox.Spreadsheet.ExcelFile
         Dim ThisCol As DataColumn
         Dim ThisRow As DataRow
-        Dim colIdx As Integer
+        Dim QueryNum As Integer
         Dim sText As String
-        Dim sUsefulName As String
+        Dim sSheetName As String
         Dim newPos As ExcelPosition
-        Dim thsHeight As Single
+        Dim RowRatio As Single
 
         ' An empty result gets no sheet at all, so PostOutput may find no worksheets.
         If Data.Rows.Count = 0 Then Return
 
         'Initialize variables
         oFile = CType(m_Output, GemBox.Spreadsheet.ExcelFile)
-        ' Here colIdx is the 1-based table position used for the default sheet name, such as Query
-        ' 3; it is not a column index.
-        colIdx = Me.Tables.IndexOf(Data) + 1 'Set tabIndex by query index
+        ' The 1-based table position names the default sheet, such as Query 3.
+        QueryNum = Me.Tables.IndexOf(Data) + 1 'Set tabIndex by query index
 
         If Data.Title = "" Then
-            sUsefulName = "Query " & colIdx
+            sSheetName = "Query " & QueryNum
         Else
             ' Sheet names are cut to 31 characters and the characters : \ / ? * [ ] are replaced
             ' with spaces, since Excel does not allow them in sheet names.
-            sUsefulName = Microsoft.VisualBasic.Left(Data.Title, 31)
-            sUsefulName = Replace(sUsefulName, ":", " ")
-            sUsefulName = Replace(sUsefulName, "\", " ")
-            sUsefulName = Replace(sUsefulName, "/", " ")
-            sUsefulName = Replace(sUsefulName, "?", " ")
-            sUsefulName = Replace(sUsefulName, "*", " ")
-            sUsefulName = Replace(sUsefulName, "[", " ")
-            sUsefulName = Replace(sUsefulName, "]", " ")
+            sSheetName = Microsoft.VisualBasic.Left(Data.Title, 31)
+            sSheetName = Replace(sSheetName, ":", " ")
+            sSheetName = Replace(sSheetName, "\", " ")
+            sSheetName = Replace(sSheetName, "/", " ")
+            sSheetName = Replace(sSheetName, "?", " ")
+            sSheetName = Replace(sSheetName, "*", " ")
+            sSheetName = Replace(sSheetName, "[", " ")
+            sSheetName = Replace(sSheetName, "]", " ")
 
         End If
 
-        oSheet = oFile.Worksheets.Add(sUsefulName)
+        oSheet = oFile.Worksheets.Add(sSheetName)
         ' Twips per vertical pixel from the VB6 compatibility library, passed to ExcelPosition
         ' along with the sizes of the first row and column.
-        thsHeight = Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsPerPixelY()
+        RowRatio = Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsPerPixelY()
         ' The sheet's default column width divided by the configured pixel width of a column,
         ' which defaults to 64.
-        SpacingBtwnCols = oSheet.DefaultColumnWidth / ConfigManager.Xls.GetAttributeDouble("ColumnWidthPixels", 64, "", False)
-        newPos = New ExcelPosition(oSheet.Rows(0).Height, oSheet.Columns(0).Width, SpacingBtwnCols, thsHeight)
+        ColumnRatio = oSheet.DefaultColumnWidth / ConfigManager.Xls.GetAttributeDouble("ColumnWidthPixels", 64, "", False)
+        newPos = New ExcelPosition(oSheet.Rows(0).Height, oSheet.Columns(0).Width, ColumnRatio, RowRatio)
 
 
         'Add Title and apply attributes
@@ -1619,7 +1618,7 @@ Public Class ResultsetsNET
         For Each ThisRow In Data.Rows
             ' Stops at row index 65535, the last row of an xls sheet, and writes a red notice
             ' there instead of data.
-            If newPos.Row = 65535 Then
+            If newPos.Row = MAXEXCELROWS - 1 Then
                 oSheet.Cells(newPos.Row, newPos.Column).Value = "Row limit reached. No more data can be dispayed."
                 oSheet.Cells(newPos.Row, newPos.Column).Style.Font.Color = Color.Red
                 Exit For
