@@ -59,12 +59,12 @@ Friend Class RTF
         ' control out and the reader's default applies. For example, MarginLeft 1 gives \margl1440
         ' and 0.75 gives \margl1080; twips are whole numbers, so 0.33 gives \margl475.
         m_Content = m_Content _
-            & IIf(MarginLeft <> Nothing, "\margl" & CInt(CDbl(MarginLeft) * 1440), "") _
-            & IIf(MarginRight <> Nothing, "\margr" & CInt(CDbl(MarginRight) * 1440), "") _
-            & IIf(MarginTop <> Nothing, "\margt" & CInt(CDbl(MarginTop) * 1440), "") _
-            & IIf(MarginBottom <> Nothing, "\margb" & CInt(CDbl(MarginBottom) * 1440), "") _
-            & IIf(PaperWidth <> Nothing, "\paperw" & CInt(CDbl(PaperWidth) * 1440), "") _
-            & IIf(PaperHeight <> Nothing, "\paperh" & CInt(CDbl(PaperHeight) * 1440), "") _
+            & IIf(MarginLeft <> Nothing, "\margl" & CInt(MarginLeft * 1440), "") _
+            & IIf(MarginRight <> Nothing, "\margr" & CInt(MarginRight * 1440), "") _
+            & IIf(MarginTop <> Nothing, "\margt" & CInt(MarginTop * 1440), "") _
+            & IIf(MarginBottom <> Nothing, "\margb" & CInt(MarginBottom * 1440), "") _
+            & IIf(PaperWidth <> Nothing, "\paperw" & CInt(PaperWidth * 1440), "") _
+            & IIf(PaperHeight <> Nothing, "\paperh" & CInt(PaperHeight * 1440), "") _
             & IIf(IsLandscape, "\landscape", "")
         Dim table As RTFTableType
         ' Each table is written as title, comments, rows, then footnote, and three empty
@@ -238,7 +238,6 @@ Friend Class RTF
     ''' past ASCII become \uN? with N as a signed 16-bit number, so "C:\é" gives " C:\\\u233?".
     ''' </summary>
     Private Function GetFormatted(ByRef Value As String, ByRef IsBold As Boolean, ByRef IsItalic As Boolean) As String
-        Dim Content As String
         Dim Text As New System.Text.StringBuilder
         For Each c As Char In Value
             If c = "\" Or c = "{" Or c = "}" Then
@@ -249,11 +248,10 @@ Friend Class RTF
                 Text.Append(c)
             End If
         Next
-        Content = IIf(IsBold, "\b", "") _
+        Return IIf(IsBold, "\b", "") _
             & IIf(IsItalic, "\i", "") & " " & Text.ToString _
             & IIf(IsBold, "\b0", "") _
             & IIf(IsItalic, "\i0", "")
-        Return (Content)
     End Function
 
     ''' <summary>

@@ -15,16 +15,14 @@ Module UtilsNET
     End Function
 
     Function Quote(ByVal vValue As Object, ByRef Qualifier As String, ByRef QualifyAll As Boolean) As String
-        Dim sReplace, x As String
-        x = IsNll(vValue, "")
+        Dim sValue As String
+        sValue = IsNll(vValue, "")
         If QualifyAll Then
-            sReplace = x
-            Return Qualifier & Replace(Trim(sReplace), Qualifier, Qualifier & Qualifier) & Qualifier
-        ElseIf InStr(1, x, Qualifier, CompareMethod.Text) > 0 Then
-            sReplace = x
-            Return Qualifier & Replace(Trim(sReplace), Qualifier, Qualifier & Qualifier) & Qualifier
+            Return Qualifier & Replace(Trim(sValue), Qualifier, Qualifier & Qualifier) & Qualifier
+        ElseIf InStr(1, sValue, Qualifier, CompareMethod.Text) > 0 Then
+            Return Qualifier & Replace(Trim(sValue), Qualifier, Qualifier & Qualifier) & Qualifier
         Else
-            Return Trim(x)
+            Return Trim(sValue)
         End If
     End Function
 
