@@ -24,10 +24,10 @@ Public Class CfgNET
         End Set
     End Property
 
-    Public Sub New(ByVal CfgID As String, ByVal DefaultPath As String, ByVal BasePath As String)
+    Public Sub New(ByVal CfgID As String, ByVal DefaultElement As String, ByVal BasePath As String)
         MyBase.New()
         Me.m_CfgID = CfgID
-        Me.m_DefaultElement = DefaultPath
+        Me.m_DefaultElement = DefaultElement
         Me.m_DefaultPath = String.Format("{0}\{1}Definitions\default{1}.xml", BasePath, Me.m_CfgID)
     End Sub
 
