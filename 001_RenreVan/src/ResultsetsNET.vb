@@ -963,7 +963,7 @@ Public Class ResultsetsNET
     ''' </summary>
     Public Function ExecuteAdHoc(ByVal SQL As String) As DataTable
         'Executes an ad hoc SQL statement and returns a resultset
-        Dim rdrMeta As Data.Common.DbDataReader = Nothing
+        Dim rdrAdHoc As Data.Common.DbDataReader = Nothing
         Dim rsAdHoc As New DataTable
 
         'Do this only if connection is available and ready
@@ -973,15 +973,15 @@ Public Class ResultsetsNET
         m_AdHocCmd.CommandText = SQL
 
         Try
-            rdrMeta = m_AdHocCmd.ExecuteReader
-            If rdrMeta.HasRows Then
-                rsAdHoc.Load(rdrMeta)
+            rdrAdHoc = m_AdHocCmd.ExecuteReader
+            If rdrAdHoc.HasRows Then
+                rsAdHoc.Load(rdrAdHoc)
             End If
         Catch ex As Exception
             Throw New Exception("Error generating Ad Hoc SQL: " & ex.Message)
         Finally
-            If Not rdrMeta Is Nothing AndAlso Not rdrMeta.IsClosed Then
-                rdrMeta.Close()
+            If Not rdrAdHoc Is Nothing AndAlso Not rdrAdHoc.IsClosed Then
+                rdrAdHoc.Close()
             End If
         End Try
 
